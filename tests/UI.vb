@@ -1,0 +1,106 @@
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Drives the program's windows as a user would: starts the main window, and answers the modal
+''' dialogs (message boxes and forms shown with ShowDialog) that a job opens while the test waits.
+''' </summary>
+Public Class UI
+    Implements IDisposable
+
+    Public ReadOnly Main As DataEntry.frmMain
+    ''' <summary>The text of each message box seen, in order.</summary>
+    Public ReadOnly Messages As New List(Of String)
+    Private ReadOnly mAnswers As New Queue(Of Action(Of Form))
+    Private WithEvents mTimer As New Timer With {.Interval = 50}
+    Private mBusy As Boolean
+
+    Public Sub New()
+        Main = New DataEntry.frmMain
+        Main.Show()
+        mTimer.Start()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' The next modal dialog is handed to this answer. A dialog with no answer waiting is closed:
+    ''' a message box by its first button.
+    ''' </summary>
+    Public Sub Answer(ByVal oAnswer As Action(Of Form))
+        mAnswers.Enqueue(oAnswer)
+    End Sub
+
+    ''' <summary>Answers the next message box by the button with this text (OK, Yes, No, Cancel).</summary>
+    Public Sub Press(ByVal sButton As String)
+        Answer(Sub(f) Click(f, sButton))
+    End Sub
+
+    Public Shared Sub Click(ByVal oForm As Form, ByVal sButton As String)
+        For Each oButton As Button In Buttons(oForm)
+            If oButton.Text.Replace("&", "").Equals(sButton, StringComparison.OrdinalIgnoreCase) Then
+                oButton.PerformClick()
+                Exit Sub
+            End If
+        Next
+        Throw New InvalidOperationException("No button " & sButton & " on " & oForm.Text)
+    End Sub
+
+    Private Shared Iterator Function Buttons(ByVal oParent As Control) As IEnumerable(Of Button)
+        For Each oControl As Control In oParent.Controls
+            If TypeOf oControl Is Button Then Yield CType(oControl, Button)
+            For Each oButton As Button In Buttons(oControl)
+                Yield oButton
+            Next
+        Next
+    End Function
+
+    Public Shared Function IsMessageBox(ByVal oForm As Form) As Boolean
+        Return oForm.GetType.Name = "MessageBoxForm"
+    End Function
+
+    Private Sub mTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mTimer.Tick
+        If mBusy Then Exit Sub
+        mBusy = True
+        Try
+            Dim oForms As New List(Of Form)
+            For Each oForm As Form In Application.OpenForms
+                oForms.Add(oForm)
+            Next
+            For Each oForm As Form In oForms
+                If oForm.Modal AndAlso oForm.Visible AndAlso oForm.Tag IsNot "answered" Then
+                    oForm.Tag = "answered"
+                    If IsMessageBox(oForm) Then
+                        Messages.Add(CStr(oForm.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(oForm)))
+                    End If
+                    If mAnswers.Count > 0 Then
+                        mAnswers.Dequeue()(oForm)
+                    ElseIf IsMessageBox(oForm) Then
+                        Buttons(oForm).First.PerformClick()
+                    Else
+                        oForm.Close()
+                    End If
+                    Exit For
+                End If
+            Next
+        Finally
+            mBusy = False
+        End Try
+    End Sub
+
+    ''' <summary>The MDI children of the main window of this type, after pending events ran.</summary>
+    Public Function Child(Of T As Form)() As T
+        Application.DoEvents()
+        Return Main.MdiChildren.OfType(Of T).LastOrDefault
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mTimer.Stop()
+        For Each oForm As Form In Main.MdiChildren
+            oForm.Close()
+        Next
+        Main.Close()
+        Main.Dispose()
+        Application.DoEvents()
+    End Sub
+End Class
