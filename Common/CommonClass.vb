@@ -30,11 +30,14 @@ Public Class CommonClass
     End Property
 
     ''' <summary>
-    ''' The folder frmSetParameters lists, so both forms use one folder.
+    ''' The folder of the differential sets, ending with its separator; frmDifferentialSet
+    ''' writes it and frmSetParameters lists it.
     ''' </summary>
     Public ReadOnly Property DifferentialSetFilePath() As String
         Get
-            Return Application.StartupPath & "\DifferentialSets\"
+            Dim sFolder As String = Path.Combine(Application.StartupPath, "DifferentialSets")
+            Directory.CreateDirectory(sFolder)
+            Return sFolder & Path.DirectorySeparatorChar
         End Get
     End Property
 End Class

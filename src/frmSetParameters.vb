@@ -1,10 +1,9 @@
 Imports Common
 Public Class frmSetParameters
     ''' <summary>
-    ''' Ends with a backslash, so file names are appended directly.
+    ''' The folder of the differential sets; it ends with its separator, so file names are appended directly.
     ''' </summary>
-    Private colFilePath As String = System.Windows.Forms.Application.StartupPath & _
-                                    "\DifferentialSets\"
+    Private colFilePath As String = clsMessages.getInstance.common.DifferentialSetFilePath
     Private mvarWizardClass As clsWizard
     Private nonNumberEntered As Boolean = False
     Private oMessages As clsMessages

@@ -55,6 +55,23 @@ Public Class UI
         Next
     End Function
 
+    ''' <summary>A user's click on a control: check boxes and radio buttons toggle, then Click runs.</summary>
+    Public Shared Sub ClickOn(ByVal oControl As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(oControl, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>The control of this name on the form.</summary>
+    Public Shared Function Find(Of T As Control)(ByVal oForm As Form, ByVal sName As String) As T
+        Return CType(oForm.Controls.Find(sName, True)(0), T)
+    End Function
+
+    ''' <summary>The table the grid shows, whether its DataSource is a DataTable or a DataView.</summary>
+    Public Shared Function Table(ByVal oGrid As DataGrid) As DataTable
+        If TypeOf oGrid.DataSource Is DataView Then Return CType(oGrid.DataSource, DataView).Table
+        Return CType(oGrid.DataSource, DataTable)
+    End Function
+
     Public Shared Function IsMessageBox(ByVal oForm As Form) As Boolean
         Return oForm.GetType.Name = "MessageBoxForm"
     End Function
