@@ -223,7 +223,6 @@ Public Class frmWizardViewFile
                     .ColumnName = columnName
                 End With
                 MyDataTable.Columns.Add(myDataColumn)
-                .TableStyles.Add(MyDataGridTableStyle)
                 Dim start2 As Integer = 0
                 If mvarWizardClass.FirstColumnAsRowName = True Then
                     start2 = 1
@@ -341,7 +340,6 @@ Public Class frmWizardViewFile
                 myDataColumn.DefaultValue = ""
                 myDataColumn.ColumnName = "#"
                 MyDataTable.Columns.Add(myDataColumn)
-                .TableStyles.Add(MyDataGridTableStyle)
                 Dim start2 As Integer = 0
                 If mvarWizardClass.FirstColumnAsRowName = True Then
                     start2 = 1
