@@ -51,4 +51,91 @@ Public Class ImportTests
         End Using
         File.Delete(sFile)
     End Sub
+
+    <Theory>
+    <InlineData(";", "RdoSemicolon")>
+    <InlineData(vbTab, "RdoTab")>
+    <InlineData(" ", "RdoBlank")>
+    Public Sub TheDelimiterIsDetected(sDelimiter As String, sRadio As String)
+        Dim sFile = TempFile(Join({"1", "2", "3"}, sDelimiter) & vbCrLf & Join({"4", "5", "6"}, sDelimiter) & vbCrLf, ".txt")
+        Using ui As New UI
+            Dim view = ViewFile(ui, sFile, 2, "Regular", False, False, 0)
+            Assert.True(UI.Find(Of RadioButton)(view, sRadio).Checked)
+            UI.Find(Of Button)(view, "cmdNext").PerformClick()
+            Dim table = UI.Table(ui.Child(Of DataEntry.frmDataEntry)().DataEntryDataGrid)
+            Assert.Equal("Row1,1,2,3;Row2,4,5,6", Cells(table))
+        End Using
+        File.Delete(sFile)
+    End Sub
+
+    <Fact>
+    Public Sub OtherAndGoRefillThePreviewWithTheTypedDelimiter()
+        Dim sFile = TempFile("1|0" & vbCrLf & "0|1" & vbCrLf, ".txt")
+        Using ui As New UI
+            Dim view = ViewFile(ui, sFile, 2, "Binary", False, False, 0)
+            UI.Find(Of RadioButton)(view, "RdoOther").Checked = True
+            UI.Find(Of Button)(view, "cmdNext").PerformClick()
+            Assert.Equal({"Enter the delimiter and press Go."}, ui.Messages)
+            UI.Find(Of Control)(view, "txtOther").Text = "|"
+            UI.Find(Of Button)(view, "cmdGo").PerformClick()
+            Assert.Equal("Row1,1,0;Row2,0,1", Cells(UI.Table(UI.Find(Of DataGrid)(view, "PreViewDataGrid"))))
+            UI.Find(Of Button)(view, "cmdNext").PerformClick()
+            Assert.Equal("Row1,1,0;Row2,0,1", Cells(UI.Table(ui.Child(Of DataEntry.frmDataEntry)().DataEntryDataGrid)))
+        End Using
+        File.Delete(sFile)
+    End Sub
+
+    <Theory>
+    <InlineData("Octal", "a,17" & vbCrLf & "b,05", "a,17;b,05", 3)>
+    <InlineData("ReverseOctal", "a,41" & vbCrLf & "b,20", "a,41;b,20", 7)>
+    <InlineData("Hexadecimal", "a,1F" & vbCrLf & "b,a0", "a,1F;b,a0", 4)>
+    <InlineData("Binarydecimal", "a,13" & vbCrLf & "b,5", "a,13;b,5", 5)>
+    Public Sub CodedFilesReadNameAndCodeLines(sType As String, sText As String, sCells As String, iType As Integer)
+        Dim sFile = TempFile(sText & vbCrLf, ".txt")
+        Using ui As New UI
+            Dim view = ViewFile(ui, sFile, 2, sType, False, True, 0)
+            UI.Find(Of Button)(view, "cmdNext").PerformClick()
+            Assert.Empty(ui.Messages)
+            Dim entry = ui.Child(Of DataEntry.frmDataEntry)()
+            Assert.Equal(iType, entry.WizardClass.DataType)
+            Assert.Equal(sCells, Cells(UI.Table(entry.DataEntryDataGrid)))
+        End Using
+        File.Delete(sFile)
+    End Sub
+
+    <Theory>
+    <InlineData("Regular", "1,-2", "Regular data must be numbers not below 0: -2")>
+    <InlineData("Regular", "1,x", "Regular data must be numbers not below 0: x")>
+    <InlineData("Binary", "1,2", "Binary data must be 0 or 1: 2")>
+    <InlineData("Octal", "a,18", "Octal codes must be digits 0 to 7 of one length: 8")>
+    <InlineData("Octal", "a,17" & vbCrLf & "b,7", "Octal codes must be digits 0 to 7 of one length: 7")>
+    <InlineData("Hexadecimal", "a,1G", "Hexadecimal codes must be digits 0 to F of one length: G")>
+    <InlineData("Binarydecimal", "a,013", "Binary decimal codes must be whole numbers: 013")>
+    Public Sub NextRefusesValuesThatBreakTheType(sType As String, sText As String, sMessage As String)
+        Dim sFile = TempFile(sText & vbCrLf, ".txt")
+        Using ui As New UI
+            Dim view = ViewFile(ui, sFile, 2, sType, False, sType <> "Regular" And sType <> "Binary", 0)
+            UI.Find(Of Button)(view, "cmdNext").PerformClick()
+            Assert.Equal({sMessage}, ui.Messages)
+            Assert.Null(ui.Child(Of DataEntry.frmDataEntry)())
+        End Using
+        File.Delete(sFile)
+    End Sub
+
+    <Fact>
+    Public Sub BackWorksAtEachStep()
+        Dim sFile = TempFile("1,2" & vbCrLf, ".txt")
+        Using ui As New UI
+            Dim view = ViewFile(ui, sFile, 2, "Regular", False, False, 0)
+            UI.Find(Of Button)(view, "cmdBack").PerformClick()
+            Dim preview = ui.Child(Of DataEntry.frmWizardPreView)()
+            UI.Find(Of Button)(preview, "cmdBack").PerformClick()
+            Dim import = ui.Child(Of DataEntry.frmWizardImportFile)()
+            Assert.Equal(sFile, UI.Find(Of Control)(import, "txtFileName").Text)
+            UI.Find(Of Button)(import, "cmdBack").PerformClick()
+            Assert.NotNull(ui.Child(Of DataEntry.frmWizard)())
+            Assert.Equal(1, ui.Main.MdiChildren.Length)
+        End Using
+        File.Delete(sFile)
+    End Sub
 End Class
