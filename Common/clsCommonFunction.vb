@@ -5,7 +5,7 @@ Public Class clsCommonFunction
 
     ''' <summary>
     ''' Adds a DataColumn named name to the table and a text column style of the given width bound
-    ''' to it.
+    ''' to it; bReadOnly keeps the user from editing the column in the grid.
     ''' </summary>
     Public Sub setColomnsToGrid(ByVal name As String, ByVal width As Integer, ByRef myDataTableConv As DataTable, ByRef tableStyle As DataGridTableStyle, Optional ByVal bReadOnly As Boolean = False, Optional ByVal bAllowDBNull As Boolean = True)
         Dim newColumn As New DataGridTextBoxColumn
@@ -21,7 +21,6 @@ Public Class clsCommonFunction
         With newDataColumn
             .DefaultValue = ""
             .ColumnName = name
-            .ReadOnly = bReadOnly
             .AllowDBNull = bAllowDBNull
         End With
         myDataTableConv.Columns.Add(newDataColumn)

@@ -252,9 +252,10 @@ Partial Public Class frmDataEntry
     End Sub
     Private Sub EndEditDataEntryDataGrid()
         With Me.DataEntryDataGrid
-            ' Passing shouldAbort False commits the pending edit. Reassigning CurrentRowIndex
-            ' pushes the row to the DataView, so scans see what was just typed.
-            .EndEdit(Nothing, .CurrentRowIndex, False)
+            ' Passing the current column and shouldAbort False commits the pending edit.
+            ' Reassigning CurrentRowIndex pushes the row to the DataView, so scans see what was
+            ' just typed.
+            .EndEdit(.TableStyles(0).GridColumnStyles(.CurrentCell.ColumnNumber), .CurrentRowIndex, False)
             .CurrentRowIndex = .CurrentRowIndex
         End With
     End Sub

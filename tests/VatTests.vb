@@ -1,0 +1,59 @@
+Public Class VatTests
+    Private Shared Function Cells(oTable As DataTable) As String
+        Return String.Join(";", oTable.Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray)))
+    End Function
+
+    ''' <summary>A new grid of this type from the parameters step, filled with these rows.</summary>
+    Friend Shared Function NewGrid(ui As UI, sType As String, iCols As Integer, rows As String()()) As DataEntry.frmDataEntry
+        ui.Main.mnuNew.PerformClick()
+        ui.Child(Of DataEntry.frmWizard)().cmdNew.PerformClick()
+        Dim params = ui.Child(Of DataEntry.frmSetParameters)()
+        If Not UI.Find(Of CheckBox)(params, "Chk" & sType).Checked Then UI.ClickOn(UI.Find(Of CheckBox)(params, "Chk" & sType))
+        If sType = "Regular" Then
+            UI.Find(Of Control)(params, "txtMinValue").Text = "0"
+            UI.Find(Of Control)(params, "txtMaxValue").Text = "9"
+        End If
+        If UI.Find(Of Control)(params, "txtCols").Enabled Then UI.Find(Of Control)(params, "txtCols").Text = CStr(iCols)
+        If UI.Find(Of Control)(params, "NumMaxDecimal").Enabled Then UI.Find(Of Control)(params, "NumMaxDecimal").Text = CStr(iCols)
+        UI.Find(Of Control)(params, "txtRows").Text = CStr(rows.Length)
+        UI.Find(Of Button)(params, "cmdNext").PerformClick()
+        Dim entry = ui.Child(Of DataEntry.frmDataEntry)()
+        Dim table = UI.Table(entry.DataEntryDataGrid)
+        For r = 0 To rows.Length - 1
+            table.Rows(r).ItemArray = rows(r)
+        Next
+        Return entry
+    End Function
+
+    <Theory>
+    <InlineData("Regular", 3, "a,1,2,3;b,4,5,9", 1)>
+    <InlineData("Binary", 2, "a,1,0;b,0,1", 2)>
+    <InlineData("Octal", 2, "a,17;b,05", 3)>
+    <InlineData("Hexadecimal", 2, "a,1F;b,A0", 4)>
+    Public Sub ASavedFileReopensWithItsTypeNamesValuesAndComment(sType As String, iCols As Integer, sCells As String, iType As Integer)
+        Dim sFile = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString("N") & ".vat")
+        Using ui As New UI
+            Dim rows = sCells.Split(";"c).Select(Function(r) r.Split(","c)).ToArray
+            Dim entry = NewGrid(ui, sType, iCols, rows)
+            entry.txtComment.Text = "field trial"
+            Dim bSaved = entry.SaveToFileVAT(sFile, 0)
+            Assert.Equal({" File saved. "}, ui.Messages)
+            Assert.True(bSaved)
+            entry.Close()
+
+            ui.Main.mnuNew.PerformClick()
+            ui.Child(Of DataEntry.frmWizard)().cmdExist.PerformClick()
+            Dim import = ui.Child(Of DataEntry.frmWizardImportFile)()
+            UI.Find(Of ComboBox)(import, "cboDataSource").SelectedIndex = 1
+            UI.Find(Of Control)(import, "txtFileName").Text = sFile
+            UI.Find(Of Button)(import, "cmdNext").PerformClick()
+            Dim reopened = ui.Child(Of DataEntry.frmDataEntry)()
+            Assert.Equal({" File saved. "}, ui.Messages)
+            Assert.Equal(iType, reopened.WizardClass.DataType)
+            Assert.Equal(sCells, Cells(UI.Table(reopened.DataEntryDataGrid)))
+            Assert.Equal("field trial", reopened.txtComment.Text)
+            Assert.Equal(sFile, reopened.lblFile.Text)
+        End Using
+        File.Delete(sFile)
+    End Sub
+End Class
