@@ -19,6 +19,33 @@ Partial Class frmMain
     Friend WithEvents mnuNew As System.Windows.Forms.MenuItem
     Friend WithEvents mnuExit As System.Windows.Forms.MenuItem
     Friend WithEvents mnuDataEntry As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSave As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSaveAs As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuExcel As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSeparator1 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuInsertRow As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuAddRow As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuDelRow As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuInsertCol As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuAddCol As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuDelCol As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSeparator2 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuRenameRows As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuRenameCols As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuTransposition As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuReset As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuZeroOne As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSeparator3 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuReplace As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuFillEmpty As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuFindInvalid As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuListInvalid As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuDelMissingCols As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuDelMissingRows As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuDelInvalidRows As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSeparator4 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSetParameters As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSetMaxAndMin As System.Windows.Forms.MenuItem
     Friend WithEvents StatusBar1 As System.Windows.Forms.StatusBar
     Friend WithEvents StatusBarPanel1 As System.Windows.Forms.StatusBarPanel
     Friend WithEvents StatusBarPanel2 As System.Windows.Forms.StatusBarPanel
@@ -29,6 +56,33 @@ Partial Class frmMain
         Me.mnuNew = New System.Windows.Forms.MenuItem
         Me.mnuExit = New System.Windows.Forms.MenuItem
         Me.mnuDataEntry = New System.Windows.Forms.MenuItem
+        Me.mnuSave = New System.Windows.Forms.MenuItem
+        Me.mnuSaveAs = New System.Windows.Forms.MenuItem
+        Me.mnuExcel = New System.Windows.Forms.MenuItem
+        Me.mnuSeparator1 = New System.Windows.Forms.MenuItem
+        Me.mnuInsertRow = New System.Windows.Forms.MenuItem
+        Me.mnuAddRow = New System.Windows.Forms.MenuItem
+        Me.mnuDelRow = New System.Windows.Forms.MenuItem
+        Me.mnuInsertCol = New System.Windows.Forms.MenuItem
+        Me.mnuAddCol = New System.Windows.Forms.MenuItem
+        Me.mnuDelCol = New System.Windows.Forms.MenuItem
+        Me.mnuSeparator2 = New System.Windows.Forms.MenuItem
+        Me.mnuRenameRows = New System.Windows.Forms.MenuItem
+        Me.mnuRenameCols = New System.Windows.Forms.MenuItem
+        Me.mnuTransposition = New System.Windows.Forms.MenuItem
+        Me.mnuReset = New System.Windows.Forms.MenuItem
+        Me.mnuZeroOne = New System.Windows.Forms.MenuItem
+        Me.mnuSeparator3 = New System.Windows.Forms.MenuItem
+        Me.mnuReplace = New System.Windows.Forms.MenuItem
+        Me.mnuFillEmpty = New System.Windows.Forms.MenuItem
+        Me.mnuFindInvalid = New System.Windows.Forms.MenuItem
+        Me.mnuListInvalid = New System.Windows.Forms.MenuItem
+        Me.mnuDelMissingCols = New System.Windows.Forms.MenuItem
+        Me.mnuDelMissingRows = New System.Windows.Forms.MenuItem
+        Me.mnuDelInvalidRows = New System.Windows.Forms.MenuItem
+        Me.mnuSeparator4 = New System.Windows.Forms.MenuItem
+        Me.mnuSetParameters = New System.Windows.Forms.MenuItem
+        Me.mnuSetMaxAndMin = New System.Windows.Forms.MenuItem
         Me.StatusBar1 = New System.Windows.Forms.StatusBar
         Me.StatusBarPanel1 = New System.Windows.Forms.StatusBarPanel
         Me.StatusBarPanel2 = New System.Windows.Forms.StatusBarPanel
@@ -59,8 +113,144 @@ Partial Class frmMain
         'mnuDataEntry
         '
         Me.mnuDataEntry.Index = 1
+        Me.mnuDataEntry.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuSave, Me.mnuSaveAs, Me.mnuExcel, Me.mnuSeparator1, Me.mnuInsertRow, Me.mnuAddRow, Me.mnuDelRow, Me.mnuInsertCol, Me.mnuAddCol, Me.mnuDelCol, Me.mnuSeparator2, Me.mnuRenameRows, Me.mnuRenameCols, Me.mnuTransposition, Me.mnuReset, Me.mnuZeroOne, Me.mnuSeparator3, Me.mnuReplace, Me.mnuFillEmpty, Me.mnuFindInvalid, Me.mnuListInvalid, Me.mnuDelMissingCols, Me.mnuDelMissingRows, Me.mnuDelInvalidRows, Me.mnuSeparator4, Me.mnuSetParameters, Me.mnuSetMaxAndMin})
         Me.mnuDataEntry.Text = "&Data entry"
         Me.mnuDataEntry.Visible = False
+        '
+        'mnuSave
+        '
+        Me.mnuSave.Index = 0
+        Me.mnuSave.Text = "&Save"
+        '
+        'mnuSaveAs
+        '
+        Me.mnuSaveAs.Index = 1
+        Me.mnuSaveAs.Text = "Save &As..."
+        '
+        'mnuExcel
+        '
+        Me.mnuExcel.Index = 2
+        Me.mnuExcel.Text = "Export to &Excel"
+        '
+        'mnuSeparator1
+        '
+        Me.mnuSeparator1.Index = 3
+        Me.mnuSeparator1.Text = "-"
+        '
+        'mnuInsertRow
+        '
+        Me.mnuInsertRow.Index = 4
+        Me.mnuInsertRow.Text = "&Insert row"
+        '
+        'mnuAddRow
+        '
+        Me.mnuAddRow.Index = 5
+        Me.mnuAddRow.Text = "A&dd row"
+        '
+        'mnuDelRow
+        '
+        Me.mnuDelRow.Index = 6
+        Me.mnuDelRow.Text = "Delete ro&w"
+        '
+        'mnuInsertCol
+        '
+        Me.mnuInsertCol.Index = 7
+        Me.mnuInsertCol.Text = "Insert c&olumn"
+        '
+        'mnuAddCol
+        '
+        Me.mnuAddCol.Index = 8
+        Me.mnuAddCol.Text = "Add co&lumn"
+        '
+        'mnuDelCol
+        '
+        Me.mnuDelCol.Index = 9
+        Me.mnuDelCol.Text = "Delete colu&mn"
+        '
+        'mnuSeparator2
+        '
+        Me.mnuSeparator2.Index = 10
+        Me.mnuSeparator2.Text = "-"
+        '
+        'mnuRenameRows
+        '
+        Me.mnuRenameRows.Index = 11
+        Me.mnuRenameRows.Text = "Rename rows"
+        '
+        'mnuRenameCols
+        '
+        Me.mnuRenameCols.Index = 12
+        Me.mnuRenameCols.Text = "Rename columns"
+        '
+        'mnuTransposition
+        '
+        Me.mnuTransposition.Index = 13
+        Me.mnuTransposition.Text = "&Transposition"
+        '
+        'mnuReset
+        '
+        Me.mnuReset.Index = 14
+        Me.mnuReset.Text = "&Reset"
+        '
+        'mnuZeroOne
+        '
+        Me.mnuZeroOne.Index = 15
+        Me.mnuZeroOne.Text = "&0-1 transformation"
+        '
+        'mnuSeparator3
+        '
+        Me.mnuSeparator3.Index = 16
+        Me.mnuSeparator3.Text = "-"
+        '
+        'mnuReplace
+        '
+        Me.mnuReplace.Index = 17
+        Me.mnuReplace.Text = "Re&place..."
+        '
+        'mnuFillEmpty
+        '
+        Me.mnuFillEmpty.Index = 18
+        Me.mnuFillEmpty.Text = "&Fill empty cells..."
+        '
+        'mnuFindInvalid
+        '
+        Me.mnuFindInvalid.Index = 19
+        Me.mnuFindInvalid.Text = "Find &next invalid cell"
+        '
+        'mnuListInvalid
+        '
+        Me.mnuListInvalid.Index = 20
+        Me.mnuListInvalid.Text = "&List invalid cells"
+        '
+        'mnuDelMissingCols
+        '
+        Me.mnuDelMissingCols.Index = 21
+        Me.mnuDelMissingCols.Text = "Delete columns with missing data"
+        '
+        'mnuDelMissingRows
+        '
+        Me.mnuDelMissingRows.Index = 22
+        Me.mnuDelMissingRows.Text = "Delete rows with missing data"
+        '
+        'mnuDelInvalidRows
+        '
+        Me.mnuDelInvalidRows.Index = 23
+        Me.mnuDelInvalidRows.Text = "Delete rows with invalid codes"
+        '
+        'mnuSeparator4
+        '
+        Me.mnuSeparator4.Index = 24
+        Me.mnuSeparator4.Text = "-"
+        '
+        'mnuSetParameters
+        '
+        Me.mnuSetParameters.Index = 25
+        Me.mnuSetParameters.Text = "Set para&meters"
+        '
+        'mnuSetMaxAndMin
+        '
+        Me.mnuSetMaxAndMin.Index = 26
+        Me.mnuSetMaxAndMin.Text = "Set max and min"
         '
         'StatusBar1
         '

@@ -29,6 +29,124 @@ Public Class frmMain
         End With
     End Sub
 
+    Private Sub mnuSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSave.Click
+        ActiveDataEntry.SetDataExportVAT("", 0, "Save")
+    End Sub
+
+    Private Sub mnuExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExcel.Click
+        ActiveDataEntry.DataEntryExcel()
+    End Sub
+
+    Private Sub mnuInsertRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInsertRow.Click
+        ActiveDataEntry.InsertRow()
+    End Sub
+
+    Private Sub mnuAddRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAddRow.Click
+        ActiveDataEntry.AddRow()
+    End Sub
+
+    Private Sub mnuDelRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDelRow.Click
+        ActiveDataEntry.DelRow()
+    End Sub
+
+    Private Sub mnuInsertCol_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInsertCol.Click
+        ActiveDataEntry.InsertCol()
+    End Sub
+
+    Private Sub mnuAddCol_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAddCol.Click
+        ActiveDataEntry.AddCol()
+    End Sub
+
+    Private Sub mnuDelCol_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDelCol.Click
+        ActiveDataEntry.DelCol()
+    End Sub
+
+    Private Sub mnuRenameRows_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRenameRows.Click
+        ActiveDataEntry.RenameRowNameInGrid()
+    End Sub
+
+    Private Sub mnuRenameCols_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRenameCols.Click
+        ActiveDataEntry.RenameColumnNameInGrid()
+    End Sub
+
+    Private Sub mnuTransposition_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTransposition.Click
+        ActiveDataEntry.Transposition()
+    End Sub
+
+    Private Sub mnuReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuReset.Click
+        ActiveDataEntry.GoReset()
+    End Sub
+
+    Private Sub mnuZeroOne_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuZeroOne.Click
+        ActiveDataEntry.ZeroOneTranformation()
+    End Sub
+
+    Private Sub mnuFindInvalid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFindInvalid.Click
+        ActiveDataEntry.FindInvalidCell()
+    End Sub
+
+    Private Sub mnuListInvalid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuListInvalid.Click
+        ActiveDataEntry.ListInvalidCell()
+    End Sub
+
+    Private Sub mnuDelMissingCols_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDelMissingCols.Click
+        ActiveDataEntry.DelMissingDataCol()
+    End Sub
+
+    Private Sub mnuDelMissingRows_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDelMissingRows.Click
+        ActiveDataEntry.DelMissingDataRow()
+    End Sub
+
+    Private Sub mnuDelInvalidRows_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDelInvalidRows.Click
+        ActiveDataEntry.DeleteRowInGrid()
+    End Sub
+
+    Private Sub mnuSetParameters_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetParameters.Click
+        ActiveDataEntry.SetParametrs()
+    End Sub
+
+    Private Sub mnuSetMaxAndMin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetMaxAndMin.Click
+        ActiveDataEntry.SetMaxAndMin()
+    End Sub
+
+    Private Sub mnuSaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSaveAs.Click
+        Dim frmExport As New frmExportData
+        frmExport.ShowDialog()
+        With frmExport
+            If Not .Cancel.Equals("Ok") Then Exit Sub
+            If .FileType = 2 Then
+                ActiveDataEntry.SetDataExportTXT(.txtFileName.Text, .RowDelimiter, .ColumnDelmiter, .SkipRows, .FirstRowHasColName, "SaveAs")
+            Else
+                ActiveDataEntry.SetDataExportVAT(.txtFileName.Text, .FileType, "SaveAs")
+            End If
+        End With
+    End Sub
+
+    Private Sub mnuReplace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuReplace.Click
+        Dim frmFind As New frmReplace
+        frmFind.WizardClass = ActiveDataEntry.WizardClass
+        frmFind.ShowDialog()
+        With frmFind
+            If .Cancel.Equals("Ok") Then ActiveDataEntry.CorrectionMissingData(False, False, .AllowReplace, .FindWhat, .ReplaceWhat)
+        End With
+    End Sub
+
+    Private Sub mnuFillEmpty_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFillEmpty.Click
+        Dim frmFill As New frmFillEmptyCell
+        frmFill.WizardClass = ActiveDataEntry.WizardClass
+        frmFill.ShowDialog()
+        If frmFill.Cancel.Equals("Ok") Then ActiveDataEntry.FillEmptyCellDataGrid(frmFill.ReplaceWhat)
+    End Sub
+
+    ''' <summary>
+    ''' The data-entry window the data-entry menu acts on.
+    ''' </summary>
+    Private ReadOnly Property ActiveDataEntry() As frmDataEntry
+        Get
+            Return CType(Me.ActiveMdiChild, frmDataEntry)
+        End Get
+    End Property
+
     Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click
         Me.Close()
     End Sub

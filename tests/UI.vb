@@ -90,8 +90,11 @@ Public Class UI
                     If IsMessageBox(oForm) Then
                         Messages.Add(CStr(oForm.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(oForm)))
                     End If
+                    ' The answer runs after this tick, so a dialog it opens is answered by the next ticks.
                     If mAnswers.Count > 0 Then
-                        mAnswers.Dequeue()(oForm)
+                        Dim oAnswer = mAnswers.Dequeue()
+                        Dim oDialog = oForm
+                        oForm.BeginInvoke(New MethodInvoker(Sub() oAnswer(oDialog)))
                     ElseIf IsMessageBox(oForm) Then
                         Buttons(oForm).First.PerformClick()
                     Else

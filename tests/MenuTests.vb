@@ -1,0 +1,73 @@
+Public Class MenuTests
+    Private Shared Function Cells(oTable As DataTable) As String
+        Return String.Join(";", oTable.Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray)))
+    End Function
+
+    Private Shared Function Grid(ui As UI) As DataTable
+        Return UI.Table(ui.Child(Of DataEntry.frmDataEntry)().DataEntryDataGrid)
+    End Function
+
+    <Fact>
+    Public Sub ZeroOneTransformationSwapsZerosAndOnes()
+        Using ui As New UI
+            VatTests.NewGrid(ui, "Binary", 2, {({"a", "1", "0"}), ({"b", "", "1"})})
+            ui.Press("Yes")
+            ui.Main.mnuZeroOne.PerformClick()
+            Assert.Equal("a,0,1;b,,0", Cells(Grid(ui)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TranspositionSwapsRowsAndColumns()
+        Using ui As New UI
+            VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", "2"}), ({"b", "3", "4"})})
+            ui.Main.mnuTransposition.PerformClick()
+            Assert.Equal("Col1,1,3;Col2,2,4", Cells(Grid(ui)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ResetAllEmptiesEveryValue()
+        Using ui As New UI
+            Dim entry = VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", "2"}), ({"b", "3", "4"})})
+            entry.DataEntryDataGrid.CurrentCell = New DataGridCell(0, 1)
+            ui.Answer(Sub(f)
+                          UI.Find(Of RadioButton)(f, "RdoAll").Checked = True
+                          UI.Find(Of Button)(f, "cmdOk").PerformClick()
+                      End Sub)
+            ui.Press("Yes")
+            ui.Main.mnuReset.PerformClick()
+            Assert.Equal("a,,;b,,", Cells(Grid(ui)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReplaceChangesEveryMatchingValue()
+        Using ui As New UI
+            VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", "2"}), ({"b", "2", "4"})})
+            ui.Answer(Sub(f)
+                          UI.Find(Of Control)(f, "txtFind").Text = "2"
+                          UI.Find(Of Control)(f, "txtReplace").Text = "5"
+                          UI.Find(Of Button)(f, "cmdOk").PerformClick()
+                      End Sub)
+            ui.Press("Yes")
+            ui.Main.mnuReplace.PerformClick()
+            Assert.Equal("a,1,5;b,5,4", Cells(Grid(ui)))
+            Assert.Equal("Replace finished.", ui.Messages.Last)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FillEmptyCellsFillsOnlyTheEmptyOnes()
+        Using ui As New UI
+            VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", ""}), ({"b", "", "4"})})
+            ui.Answer(Sub(f)
+                          UI.Find(Of Control)(f, "txtReplace").Text = "7"
+                          UI.Find(Of Button)(f, "cmdOk").PerformClick()
+                      End Sub)
+            ui.Press("Yes")
+            ui.Main.mnuFillEmpty.PerformClick()
+            Assert.Equal("a,1,7;b,7,4", Cells(Grid(ui)))
+        End Using
+    End Sub
+End Class
