@@ -124,9 +124,11 @@ Partial Public Class frmDataEntry
                         End If
                     Next
                 End If
-                If mvarWizardClass.DataType = 3 Or mvarWizardClass.DataType = 4 Then
+                If mvarWizardClass.DataType = 3 Or mvarWizardClass.DataType = 4 Or mvarWizardClass.DataType = 7 Then
                     sValue = dr(1).ToString
-                    ' In types 3 and 4 iColumnIndex counts rows from 0, so the first row's value
+                    ' The coded types write the row name and the code, as type 5 does.
+                    sbv.Append(dr(0).ToString).Append(sColumnDelmiter).Append(sValue)
+                    ' In types 3, 4 and 7 iColumnIndex counts rows from 0, so the first row's value
                     ' length becomes the reference. Every later value of another length is
                     ' flagged, and so is a blank one. Example: a first value "0101" sets the
                     ' length to 4, so a later "011" is listed.

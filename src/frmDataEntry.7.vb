@@ -242,7 +242,12 @@ Partial Public Class frmDataEntry
     End Sub
     Sub SetMaxAndMin()
         Dim frmSet As New frmSetParameters
-        frmSet.ShowDialog()
+        ' The parameters step reads the wizard object at Load and opens its next window in the
+        ' same MDI parent, as in the wizard.
+        frmSet.WizardClass = mvarWizardClass
+        frmSet.MdiParent = Me.MdiParent
+        frmSet.ControlBox = False
+        frmSet.Show()
     End Sub
     Sub DataEntryExcel()
         Dim o As New clsExcel

@@ -71,3 +71,16 @@ Public Class MenuTests
         End Using
     End Sub
 End Class
+
+Public Class MenuParametersTests
+    <Fact>
+    Public Sub SetMaxAndMinOpensTheParametersStepForThisData()
+        Using ui As New UI
+            Dim entry = VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", "2"})})
+            ui.Main.mnuSetMaxAndMin.PerformClick()
+            Dim params = ui.Child(Of DataEntry.frmSetParameters)()
+            Assert.Same(entry.WizardClass, params.WizardClass)
+            Assert.Same(ui.Main, params.MdiParent)
+        End Using
+    End Sub
+End Class
