@@ -30,10 +30,6 @@ Public Class ImportTests
         Return sFile
     End Function
 
-    Private Shared Function Cells(oTable As DataTable) As String
-        Return String.Join(";", oTable.Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray)))
-    End Function
-
     <Fact>
     Public Sub ATextFileWithCommentHeaderAndRowNamesFillsTheGrid()
         Dim sFile = TempFile("trial 1" & vbCrLf & ",c1,c2,c3" & vbCrLf & "r1,1,2,3" & vbCrLf & "r2,4,5,6" & vbCrLf, ".txt")
@@ -45,7 +41,7 @@ Public Class ImportTests
             Dim entry = ui.Child(Of DataEntry.frmDataEntry)()
             Dim table = UI.Table(entry.DataEntryDataGrid)
             Assert.Equal({"c1", "c2", "c3"}, table.Columns.Cast(Of DataColumn).Skip(1).Select(Function(c) c.ColumnName))
-            Assert.Equal("r1,1,2,3;r2,4,5,6", Cells(table))
+            Assert.Equal("r1,1,2,3;r2,4,5,6", UI.Cells(table))
             Assert.Equal("trial 1", entry.txtComment.Text.Trim)
             Assert.Equal("6", entry.txtMaxValue.Text)
         End Using
@@ -63,7 +59,7 @@ Public Class ImportTests
             Assert.True(UI.Find(Of RadioButton)(view, sRadio).Checked)
             UI.Find(Of Button)(view, "cmdNext").PerformClick()
             Dim table = UI.Table(ui.Child(Of DataEntry.frmDataEntry)().DataEntryDataGrid)
-            Assert.Equal("Row1,1,2,3;Row2,4,5,6", Cells(table))
+            Assert.Equal("Row1,1,2,3;Row2,4,5,6", UI.Cells(table))
         End Using
         File.Delete(sFile)
     End Sub
@@ -78,9 +74,9 @@ Public Class ImportTests
             Assert.Equal({"Enter the delimiter and press Go."}, ui.Messages)
             UI.Find(Of Control)(view, "txtOther").Text = "|"
             UI.Find(Of Button)(view, "cmdGo").PerformClick()
-            Assert.Equal("Row1,1,0;Row2,0,1", Cells(UI.Table(UI.Find(Of DataGrid)(view, "PreViewDataGrid"))))
+            Assert.Equal("Row1,1,0;Row2,0,1", UI.Cells(UI.Table(UI.Find(Of DataGrid)(view, "PreViewDataGrid"))))
             UI.Find(Of Button)(view, "cmdNext").PerformClick()
-            Assert.Equal("Row1,1,0;Row2,0,1", Cells(UI.Table(ui.Child(Of DataEntry.frmDataEntry)().DataEntryDataGrid)))
+            Assert.Equal("Row1,1,0;Row2,0,1", UI.Cells(UI.Table(ui.Child(Of DataEntry.frmDataEntry)().DataEntryDataGrid)))
         End Using
         File.Delete(sFile)
     End Sub
@@ -98,7 +94,7 @@ Public Class ImportTests
             Assert.Empty(ui.Messages)
             Dim entry = ui.Child(Of DataEntry.frmDataEntry)()
             Assert.Equal(iType, entry.WizardClass.DataType)
-            Assert.Equal(sCells, Cells(UI.Table(entry.DataEntryDataGrid)))
+            Assert.Equal(sCells, UI.Cells(UI.Table(entry.DataEntryDataGrid)))
         End Using
         File.Delete(sFile)
     End Sub

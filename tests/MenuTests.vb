@@ -1,8 +1,4 @@
 Public Class MenuTests
-    Private Shared Function Cells(oTable As DataTable) As String
-        Return String.Join(";", oTable.Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray)))
-    End Function
-
     Private Shared Function Grid(ui As UI) As DataTable
         Return UI.Table(ui.Child(Of DataEntry.frmDataEntry)().DataEntryDataGrid)
     End Function
@@ -13,7 +9,7 @@ Public Class MenuTests
             VatTests.NewGrid(ui, "Binary", 2, {({"a", "1", "0"}), ({"b", "", "1"})})
             ui.Press("Yes")
             ui.Main.mnuZeroOne.PerformClick()
-            Assert.Equal("a,0,1;b,,0", Cells(Grid(ui)))
+            Assert.Equal("a,0,1;b,,0", UI.Cells(Grid(ui)))
         End Using
     End Sub
 
@@ -22,7 +18,7 @@ Public Class MenuTests
         Using ui As New UI
             VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", "2"}), ({"b", "3", "4"})})
             ui.Main.mnuTransposition.PerformClick()
-            Assert.Equal("Col1,1,3;Col2,2,4", Cells(Grid(ui)))
+            Assert.Equal("Col1,1,3;Col2,2,4", UI.Cells(Grid(ui)))
         End Using
     End Sub
 
@@ -37,7 +33,7 @@ Public Class MenuTests
                       End Sub)
             ui.Press("Yes")
             ui.Main.mnuReset.PerformClick()
-            Assert.Equal("a,,;b,,", Cells(Grid(ui)))
+            Assert.Equal("a,,;b,,", UI.Cells(Grid(ui)))
         End Using
     End Sub
 
@@ -52,7 +48,7 @@ Public Class MenuTests
                       End Sub)
             ui.Press("Yes")
             ui.Main.mnuReplace.PerformClick()
-            Assert.Equal("a,1,5;b,5,4", Cells(Grid(ui)))
+            Assert.Equal("a,1,5;b,5,4", UI.Cells(Grid(ui)))
             Assert.Equal("Replace finished.", ui.Messages.Last)
         End Using
     End Sub
@@ -67,7 +63,7 @@ Public Class MenuTests
                       End Sub)
             ui.Press("Yes")
             ui.Main.mnuFillEmpty.PerformClick()
-            Assert.Equal("a,1,7;b,7,4", Cells(Grid(ui)))
+            Assert.Equal("a,1,7;b,7,4", UI.Cells(Grid(ui)))
         End Using
     End Sub
 End Class

@@ -72,6 +72,11 @@ Public Class UI
         Return CType(oGrid.DataSource, DataTable)
     End Function
 
+    ''' <summary>The table's rows, cells joined by commas and rows by semicolons.</summary>
+    Public Shared Function Cells(ByVal oTable As DataTable) As String
+        Return String.Join(";", oTable.Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray)))
+    End Function
+
     Public Shared Function IsMessageBox(ByVal oForm As Form) As Boolean
         Return oForm.GetType.Name = "MessageBoxForm"
     End Function

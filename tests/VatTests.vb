@@ -1,8 +1,4 @@
 Public Class VatTests
-    Private Shared Function Cells(oTable As DataTable) As String
-        Return String.Join(";", oTable.Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray)))
-    End Function
-
     ''' <summary>A new grid of this type from the parameters step, filled with these rows.</summary>
     Friend Shared Function NewGrid(ui As UI, sType As String, iCols As Integer, rows As String()()) As DataEntry.frmDataEntry
         ui.Main.mnuNew.PerformClick()
@@ -50,7 +46,7 @@ Public Class VatTests
             Dim reopened = ui.Child(Of DataEntry.frmDataEntry)()
             Assert.Equal({" File saved. "}, ui.Messages)
             Assert.Equal(iType, reopened.WizardClass.DataType)
-            Assert.Equal(sCells, Cells(UI.Table(reopened.DataEntryDataGrid)))
+            Assert.Equal(sCells, UI.Cells(UI.Table(reopened.DataEntryDataGrid)))
             Assert.Equal("field trial", reopened.txtComment.Text)
             Assert.Equal(sFile, reopened.lblFile.Text)
         End Using
