@@ -54,6 +54,31 @@ Public Class MenuTests
     End Sub
 
     <Fact>
+    Public Sub ReplaceRefusesValuesOutOfRangeAndTellsWhenNothingIsFound()
+        Using ui As New UI
+            VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", "2"})})
+            ui.Answer(Sub(f)
+                          UI.Find(Of Control)(f, "txtFind").Text = "12"
+                          UI.Find(Of Button)(f, "cmdOk").PerformClick()
+                          UI.Find(Of Control)(f, "txtFind").Text = "3"
+                          UI.Find(Of Control)(f, "txtReplace").Text = "12"
+                          UI.Find(Of Button)(f, "cmdOk").PerformClick()
+                          UI.Find(Of Control)(f, "txtReplace").Text = "5"
+                          UI.Find(Of Button)(f, "cmdOk").PerformClick()
+                      End Sub)
+            ui.Press("OK")
+            ui.Press("OK")
+            ui.Press("Yes")
+            ui.Main.mnuReplace.PerformClick()
+            Assert.Equal("a,1,2", UI.Cells(Grid(ui)))
+            Assert.Equal(4, ui.Messages.Count)
+            Assert.EndsWith("12", ui.Messages(0))
+            Assert.EndsWith("12", ui.Messages(1))
+            Assert.Equal("The value 3 was not found.", ui.Messages.Last)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FillEmptyCellsFillsOnlyTheEmptyOnes()
         Using ui As New UI
             VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", ""}), ({"b", "", "4"})})
@@ -64,6 +89,15 @@ Public Class MenuTests
             ui.Press("Yes")
             ui.Main.mnuFillEmpty.PerformClick()
             Assert.Equal("a,1,7;b,7,4", UI.Cells(Grid(ui)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExcelExportOpensTheGridsTableInExcel()
+        Using ui As New UI
+            VatTests.NewGrid(ui, "Regular", 2, {({"alpha", "1", "2"})})
+            ui.Main.mnuExcel.PerformClick()
+            Assert.Contains("alpha", File.ReadAllText("C:\1.xls"))
         End Using
     End Sub
 End Class

@@ -46,11 +46,23 @@ Public Class UI
         Throw New InvalidOperationException("No button " & sButton & " on " & oForm.Text)
     End Sub
 
-    Private Shared Iterator Function Buttons(ByVal oParent As Control) As IEnumerable(Of Button)
+    Private Shared Function Buttons(ByVal oParent As Control) As IEnumerable(Of Button)
+        Return Controls(oParent).OfType(Of Button)
+    End Function
+
+    ''' <summary>Answers the next file dialog by typing this path as the file name and pressing its button.</summary>
+    Public Sub ChooseFile(ByVal sPath As String, ByVal sButton As String)
+        Answer(Sub(f)
+                   Controls(f).OfType(Of ComboBox).First(Function(c) c.GetType Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = sPath
+                   Click(f, sButton)
+               End Sub)
+    End Sub
+
+    Private Shared Iterator Function Controls(ByVal oParent As Control) As IEnumerable(Of Control)
         For Each oControl As Control In oParent.Controls
-            If TypeOf oControl Is Button Then Yield CType(oControl, Button)
-            For Each oButton As Button In Buttons(oControl)
-                Yield oButton
+            Yield oControl
+            For Each oChild As Control In Controls(oControl)
+                Yield oChild
             Next
         Next
     End Function
