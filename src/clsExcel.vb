@@ -304,9 +304,9 @@ Public Class clsExcel
             ws3 = .Worksheets(3)
             ws4 = .Worksheets(4)
         End With
-        ' Takes the text after the last backslash. For example, "C:\data\trial.csv" gives
-        ' "trial.csv"; a path with no backslash gives -1 + 1 = 0, so the whole string is used.
-        sSheetName = sFilePath.Substring(sFilePath.LastIndexOf("\") + 1)
+        ' Takes the text after the last folder separator. For example, "C:\data\trial.csv" gives
+        ' "trial.csv"; a path with no separator is used whole.
+        sSheetName = IO.Path.GetFileName(sFilePath)
         ' A Hashtable returns Nothing for a missing key. hCutOffValue must therefore hold an entry
         ' for this file name, or the first use of oCutOffValue below throws.
         oCutOffValue = hCutOffValue(sSheetName)

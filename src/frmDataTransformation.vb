@@ -328,10 +328,10 @@ Public Class frmDataTransformation
             Dim y As String
             Dim hilo_ct As clsCutOffValue
             y = clsCommonFunction.getCutOffValue(sFullFileName)
-            ' The key is the bare file name after the last backslash, matching how hCutOffValue is
-            ' filled. If the file has no entry, hilo_ct is Nothing, the comparison below throws,
-            ' and the catch reports that the file was not saved.
-            hilo_ct = hCutOffValue(sFullFileName.Substring(sFullFileName.LastIndexOf("\") + 1))
+            ' The key is the bare file name after the last folder separator, matching how
+            ' hCutOffValue is filled. If the file has no entry, hilo_ct is Nothing, the comparison
+            ' below throws, and the catch reports that the file was not saved.
+            hilo_ct = hCutOffValue(IO.Path.GetFileName(sFullFileName))
 
             clsCommonFunction.setXmlNode("DATA/DECODEPARAMETRS/DECODEPARAMETR/CUTOFFVALUE", txtToMin.Text, sFullFileName)
 
@@ -1434,7 +1434,7 @@ Public Class frmDataTransformation
             indexRow = arrRow.Length
             arrRow = arrRow(0).Split(",")
             indexColn = arrRow.Length
-            sMatrixData = sFilePath.Substring(sFilePath.LastIndexOf("\") + 1) & vbCrLf & sAlreadyDone
+            sMatrixData = IO.Path.GetFileName(sFilePath) & vbCrLf & sAlreadyDone
             sNumberOfSampleText = sNumberOfSampleText & indexRow & vbCrLf
             sSampleSizeText = sSampleSizeText & indexColn & vbCrLf
             answer = MsgBox(sMatrixData & sNumberOfSampleText & sSampleSizeText & sSampleSize, _

@@ -17,6 +17,7 @@ Partial Class frmMain
     Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
     Friend WithEvents mnuFile As System.Windows.Forms.MenuItem
     Friend WithEvents mnuNew As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuDataTransformation As System.Windows.Forms.MenuItem
     Friend WithEvents mnuExit As System.Windows.Forms.MenuItem
     Friend WithEvents mnuDataEntry As System.Windows.Forms.MenuItem
     Friend WithEvents mnuSave As System.Windows.Forms.MenuItem
@@ -54,6 +55,7 @@ Partial Class frmMain
         Me.MainMenu1 = New System.Windows.Forms.MainMenu(Me.components)
         Me.mnuFile = New System.Windows.Forms.MenuItem
         Me.mnuNew = New System.Windows.Forms.MenuItem
+        Me.mnuDataTransformation = New System.Windows.Forms.MenuItem
         Me.mnuExit = New System.Windows.Forms.MenuItem
         Me.mnuDataEntry = New System.Windows.Forms.MenuItem
         Me.mnuSave = New System.Windows.Forms.MenuItem
@@ -97,7 +99,7 @@ Partial Class frmMain
         'mnuFile
         '
         Me.mnuFile.Index = 0
-        Me.mnuFile.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuNew, Me.mnuExit})
+        Me.mnuFile.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuNew, Me.mnuDataTransformation, Me.mnuExit})
         Me.mnuFile.Text = "&File"
         '
         'mnuNew
@@ -105,9 +107,14 @@ Partial Class frmMain
         Me.mnuNew.Index = 0
         Me.mnuNew.Text = "&New"
         '
+        'mnuDataTransformation
+        '
+        Me.mnuDataTransformation.Index = 1
+        Me.mnuDataTransformation.Text = "&Data transformation"
+        '
         'mnuExit
         '
-        Me.mnuExit.Index = 1
+        Me.mnuExit.Index = 2
         Me.mnuExit.Text = "E&xit"
         '
         'mnuDataEntry

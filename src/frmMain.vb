@@ -1,6 +1,7 @@
 ''' <summary>
-''' The main window: an MDI container whose File menu opens the wizard. Menu index 1 holds the
-''' data-entry commands, hidden until a data-entry window loads and setMainMenu shows it.
+''' The main window: an MDI container whose File menu opens the wizard and the data
+''' transformation. Menu index 1 holds the data-entry commands, hidden until a data-entry window
+''' loads and setMainMenu shows it.
 ''' </summary>
 Public Class frmMain
 
@@ -25,6 +26,15 @@ Public Class frmMain
             .oCommon = Common.clsMessages.getInstance.common
             .MdiParent = Me
             .ControlBox = False
+            .Show()
+        End With
+    End Sub
+
+    Private Sub mnuDataTransformation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDataTransformation.Click
+        Dim frmTransformation As New frmDataTransformation
+        With frmTransformation
+            .MdiParent = Me
+            .psbp = Me.StatusBar1
             .Show()
         End With
     End Sub

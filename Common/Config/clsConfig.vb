@@ -45,9 +45,15 @@ Namespace Config
             End Set
         End Property
 
+        ''' <summary>
+        ''' The folder of the files to transform, ending with its separator, since the window appends
+        ''' file names to it; "" when none was chosen.
+        ''' </summary>
         Public Property FilePathDataTransformation() As String
             Get
-                Return getValue("FILEPATHDATATRANSFORMATION", "")
+                Dim sFolder As String = getValue("FILEPATHDATATRANSFORMATION", "")
+                If sFolder.Equals("") OrElse sFolder.EndsWith(IO.Path.DirectorySeparatorChar) Then Return sFolder
+                Return sFolder & IO.Path.DirectorySeparatorChar
             End Get
             Set(ByVal Value As String)
                 setValue("FILEPATHDATATRANSFORMATION", Value)
