@@ -45,7 +45,7 @@ Public Class TransformationTests
     End Function
 
     <Fact>
-    Public Sub TheChosenFolderIsRememberedAndItsVatFilesListed()
+    Public Sub TheChosenFolderIsRememberedItsVatFilesListedAndAllMoveToRunAndBack()
         SaveVat(Path.Combine(mFolder, "b.vat"), "Binary", 2, "r1,1,0")
         File.Copy(Path.Combine(mFolder, "b.vat"), Path.Combine(mFolder, "a.vat"))
         File.WriteAllText(Path.Combine(mFolder, "notes.txt"), "")
@@ -54,6 +54,12 @@ Public Class TransformationTests
             Assert.Equal("a.vat|b.vat", Items(UI.Find(Of ListBox)(form, "lstFiles")))
             Assert.Equal(mFolder & Path.DirectorySeparatorChar, New Common.Config.clsConfig("").FilePathDataTransformation)
             Assert.Same(ui.Main.StatusBar1, form.psbp)
+
+            UI.Find(Of Button)(form, "btnToRunAll").PerformClick()
+            Assert.Equal("a.vat|b.vat", Items(UI.Find(Of ListBox)(form, "lstFilesToRun")))
+            UI.Find(Of Button)(form, "btnFromRunAll").PerformClick()
+            Assert.Equal("", Items(UI.Find(Of ListBox)(form, "lstFilesToRun")))
+            Assert.Equal("a.vat|b.vat", Items(UI.Find(Of ListBox)(form, "lstFiles")))
         End Using
     End Sub
 
@@ -100,6 +106,8 @@ Public Class TransformationTests
     <Theory>
     <InlineData("Binary", 3, "r1,1,0,1;r2,0,1,1", "r1,1,0,1;r2,0,1,1", "r1,5,5,5,5;r2,6,3,6,6")>
     <InlineData("Octal", 2, "r1,17;r2,05", "r1,1,0,0,1,1,1;r2,0,0,0,1,0,1", "r1,17,47,93,57;r2,05,05,82,40")>
+    <InlineData("ReverseOctal", 2, "r1,41;r2,50", "r1,1,0,0,0,0,1;r2,1,0,1,0,0,0", "r1,14,41,12,33;r2,50,50,50,5")>
+    <InlineData("Binarydecimal", 2, "r1,13;r2,5", "r1,1,0,1,1;r2,1,0,1,0", "r1,51,54,D,13;r2,50,50,5,5")>
     <InlineData("Hexadecimal", 2, "r1,1F;r2,a0", "r1,1,0,0,0,1,1,1,1;r2,0,1,0,1,0,0,0,0", "r1,163,436,1F,241;r2,210,240,A0,10")>
     Public Sub ConvertWritesTheDecodedAndConvertedRowsAndShowsThem(sType As String, iCols As Integer, sCells As String, sDecode As String, sConvert As String)
         SaveVat(Path.Combine(mFolder, "c.vat"), sType, iCols, sCells)
