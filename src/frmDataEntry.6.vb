@@ -436,9 +436,10 @@ Partial Public Class frmDataEntry
 				lblCurrentCol.Text = myDataTable.Columns(ColNo).Caption
 				lblSlesh.Text = "/"
 			End If
-			' Reassigning CurrentCell puts the grid back on the stored position. DoEvents
-			' processes pending window messages so the grid repaints before the caller continues.
-			.CurrentCell() = New DataGridCell(RowNo, ColNo)
+			' Reassigning CurrentCell puts the grid back on the stored position; a grid with no rows
+			' has none. DoEvents processes pending window messages so the grid repaints before the
+			' caller continues.
+			If myDataTable.Rows.Count > 0 Then .CurrentCell() = New DataGridCell(RowNo, ColNo)
 			System.Windows.Forms.Application.DoEvents()
 		End With
 	End Sub

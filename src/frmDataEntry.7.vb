@@ -259,9 +259,9 @@ Partial Public Class frmDataEntry
         With Me.DataEntryDataGrid
             ' Passing the current column and shouldAbort False commits the pending edit.
             ' Reassigning CurrentRowIndex pushes the row to the DataView, so scans see what was
-            ' just typed.
+            ' just typed; an empty view has no row to push.
             .EndEdit(.TableStyles(0).GridColumnStyles(.CurrentCell.ColumnNumber), .CurrentRowIndex, False)
-            .CurrentRowIndex = .CurrentRowIndex
+            If .DataSource.Count > 0 Then .CurrentRowIndex = .CurrentRowIndex
         End With
     End Sub
     Private Sub DataEntryDataGrid_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataEntryDataGrid.CurrentCellChanged

@@ -94,4 +94,19 @@ Public Class RowColumnTests
             Assert.Equal("a,1,2;beta,3,4", UI.Cells(table))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub AnEmptyTableRefusesInsertsAndDeletes()
+        Using ui As New UI
+            Dim entry = VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", "2"})})
+            ui.Press("Yes")
+            ui.Main.mnuDelRow.PerformClick()
+            Assert.Equal(0, UI.Table(entry.DataEntryDataGrid).Rows.Count)
+            ui.Main.mnuInsertRow.PerformClick()
+            ui.Main.mnuDelRow.PerformClick()
+            ui.Main.mnuDelCol.PerformClick()
+            Assert.Equal({"There is no row to insert before; add a row first.", "There is no row to delete.", "Choose a data column first; the first column and an empty table can not be changed."}, ui.Messages.Skip(1))
+            Assert.Equal(3, UI.Table(entry.DataEntryDataGrid).Columns.Count)
+        End Using
+    End Sub
 End Class
