@@ -114,3 +114,38 @@ Public Class MenuParametersTests
         End Using
     End Sub
 End Class
+
+Public Class CellEditingTests
+    ''' <summary>Types the key into the first data column's cell box holding sText; True when the key is refused.</summary>
+    Private Shared Function Refused(entry As DataEntry.frmDataEntry, sText As String, cKey As Char) As Boolean
+        Dim oBox = CType(entry.DataEntryDataGrid.TableStyles(0).GridColumnStyles(1), DataGridTextBoxColumn).TextBox
+        oBox.Text = sText
+        Dim e As New KeyPressEventArgs(cKey)
+        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oBox, {e})
+        Return e.Handled
+    End Function
+
+    <Theory>
+    <InlineData("Regular", "a"c, "5"c)>
+    <InlineData("Binary", "2"c, "1"c)>
+    <InlineData("Octal", "8"c, "7"c)>
+    <InlineData("Hexadecimal", "g"c, "f"c)>
+    <InlineData("Binarydecimal", "x"c, "1"c)>
+    Public Sub EachTypesCellsRefuseTheCharactersItForbids(sType As String, cRefused As Char, cAllowed As Char)
+        Using ui As New UI
+            Dim entry = VatTests.NewGrid(ui, sType, 2, {({"a"})})
+            Assert.True(Refused(entry, "", cRefused))
+            Assert.False(Refused(entry, "", cAllowed))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ARegularValueOutOfRangeIsRefusedWhenItsCellIsLeft()
+        Using ui As New UI
+            Dim entry = VatTests.NewGrid(ui, "Regular", 2, {({"a", "", ""})})
+            UI.Table(entry.DataEntryDataGrid).Rows(0)(1) = "15"
+            entry.DataEntryDataGrid.CurrentCell = New DataGridCell(0, 2)
+            Assert.EndsWith(" 15 ", ui.Messages.Single)
+        End Using
+    End Sub
+End Class
