@@ -4,6 +4,7 @@
 ''' loads and setMainMenu shows it.
 ''' </summary>
 Public Class frmMain
+    Private Const XmlMessagesNode As String = "MESSAGES/FORMSMESSAGES/FRMMAIN/"
 
     <STAThread()> Public Shared Sub Main()
         Application.EnableVisualStyles()
@@ -18,6 +19,36 @@ Public Class frmMain
     Private Sub setComponent()
         Dim oMessages As Common.clsMessages = Common.clsMessages.getInstance
         Me.Text = oMessages.getMessageDescription("MESSAGES/FORMSMESSAGES/DATAENTRY/TITLE", Me.Text)
+        With oMessages
+            mnuFile.Text = .getMessageDescription(XmlMessagesNode & "M100000", mnuFile.Text)
+            mnuNew.Text = .getMessageDescription(XmlMessagesNode & "M100010", mnuNew.Text)
+            mnuDataTransformation.Text = .getMessageDescription(XmlMessagesNode & "M100020", mnuDataTransformation.Text)
+            mnuExit.Text = .getMessageDescription(XmlMessagesNode & "M100030", mnuExit.Text)
+            mnuDataEntry.Text = .getMessageDescription(XmlMessagesNode & "M100040", mnuDataEntry.Text)
+            mnuSave.Text = .getMessageDescription(XmlMessagesNode & "M100050", mnuSave.Text)
+            mnuSaveAs.Text = .getMessageDescription(XmlMessagesNode & "M100060", mnuSaveAs.Text)
+            mnuExcel.Text = .getMessageDescription(XmlMessagesNode & "M100070", mnuExcel.Text)
+            mnuInsertRow.Text = .getMessageDescription(XmlMessagesNode & "M100080", mnuInsertRow.Text)
+            mnuAddRow.Text = .getMessageDescription(XmlMessagesNode & "M100090", mnuAddRow.Text)
+            mnuDelRow.Text = .getMessageDescription(XmlMessagesNode & "M100100", mnuDelRow.Text)
+            mnuInsertCol.Text = .getMessageDescription(XmlMessagesNode & "M100110", mnuInsertCol.Text)
+            mnuAddCol.Text = .getMessageDescription(XmlMessagesNode & "M100120", mnuAddCol.Text)
+            mnuDelCol.Text = .getMessageDescription(XmlMessagesNode & "M100130", mnuDelCol.Text)
+            mnuRenameRows.Text = .getMessageDescription(XmlMessagesNode & "M100140", mnuRenameRows.Text)
+            mnuRenameCols.Text = .getMessageDescription(XmlMessagesNode & "M100150", mnuRenameCols.Text)
+            mnuTransposition.Text = .getMessageDescription(XmlMessagesNode & "M100160", mnuTransposition.Text)
+            mnuReset.Text = .getMessageDescription(XmlMessagesNode & "M100170", mnuReset.Text)
+            mnuZeroOne.Text = .getMessageDescription(XmlMessagesNode & "M100180", mnuZeroOne.Text)
+            mnuReplace.Text = .getMessageDescription(XmlMessagesNode & "M100190", mnuReplace.Text)
+            mnuFillEmpty.Text = .getMessageDescription(XmlMessagesNode & "M100200", mnuFillEmpty.Text)
+            mnuFindInvalid.Text = .getMessageDescription(XmlMessagesNode & "M100210", mnuFindInvalid.Text)
+            mnuListInvalid.Text = .getMessageDescription(XmlMessagesNode & "M100220", mnuListInvalid.Text)
+            mnuDelMissingCols.Text = .getMessageDescription(XmlMessagesNode & "M100230", mnuDelMissingCols.Text)
+            mnuDelMissingRows.Text = .getMessageDescription(XmlMessagesNode & "M100240", mnuDelMissingRows.Text)
+            mnuDelInvalidRows.Text = .getMessageDescription(XmlMessagesNode & "M100250", mnuDelInvalidRows.Text)
+            mnuSetParameters.Text = .getMessageDescription(XmlMessagesNode & "M100260", mnuSetParameters.Text)
+            mnuSetMaxAndMin.Text = .getMessageDescription(XmlMessagesNode & "M100270", mnuSetMaxAndMin.Text)
+        End With
     End Sub
 
     Private Sub mnuNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNew.Click
