@@ -54,6 +54,10 @@ Public Class TransformationTests
             Assert.Equal("a.vat|b.vat", Items(UI.Find(Of ListBox)(form, "lstFiles")))
             Assert.Equal(mFolder & Path.DirectorySeparatorChar, New Common.Config.clsConfig("").FilePathDataTransformation)
             Assert.Same(ui.Main.StatusBar1, form.psbp)
+            form.Close()
+            ui.Main.mnuDataTransformation.PerformClick()
+            form = ui.Child(Of DataEntry.frmDataTransformation)()
+            Assert.Equal("a.vat|b.vat", Items(UI.Find(Of ListBox)(form, "lstFiles")))
 
             UI.Find(Of Button)(form, "btnToRunAll").PerformClick()
             Assert.Equal("a.vat|b.vat", Items(UI.Find(Of ListBox)(form, "lstFilesToRun")))
