@@ -25,7 +25,7 @@ Public Class ImportTests
     End Function
 
     Friend Shared Function TempFile(sText As String, sExtension As String) As String
-        Dim sFile = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString("N") & sExtension)
+        Dim sFile = UI.TempPath(sExtension)
         File.WriteAllText(sFile, sText)
         Return sFile
     End Function

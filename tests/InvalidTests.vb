@@ -23,7 +23,7 @@ Public Class InvalidTests
 
     <Fact>
     Public Sub ListInvalidCellsSavesTheListToATextFile()
-        Dim sFile = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString("N") & ".txt")
+        Dim sFile = UI.TempPath(".txt")
         Using ui As New UI
             VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", "2"}), ({"b", "3", ""})})
             ui.Answer(Sub(f)

@@ -1,8 +1,4 @@
 Public Class SaveTests
-    Private Shared Function TempFile(sExtension As String) As String
-        Return Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString("N") & sExtension)
-    End Function
-
     ''' <summary>Answers Save As: the data source by its index (1 VAT, 2 text), the file and the column delimiter's index.</summary>
     Private Shared Sub SaveAs(ui As UI, iSource As Integer, sFile As String, iDelimiter As Integer)
         ui.Answer(Sub(f)
@@ -15,7 +11,7 @@ Public Class SaveTests
 
     <Fact>
     Public Sub SaveOfANewGridAsksAVatNameThenAsksToReplaceIt()
-        Dim sFile = TempFile(".vat")
+        Dim sFile = UI.TempPath(".vat")
         Using ui As New UI
             Dim entry = VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", "2"})})
             ui.ChooseFile(sFile, "Save")
@@ -40,7 +36,7 @@ Public Class SaveTests
     <InlineData("Regular", 2, "a,1,2", "field trial" & vbCrLf & " ;Col1;Col2" & vbCrLf & "a;1;2" & vbCrLf)>
     <InlineData("Octal", 2, "a,17", "field trial" & vbCrLf & " ;Octal code" & vbCrLf & "a;17" & vbCrLf)>
     Public Sub SaveAsTextWritesTheCommentTheCaptionsAndTheRows(sType As String, iCols As Integer, sCells As String, sText As String)
-        Dim sFile = TempFile(".txt")
+        Dim sFile = UI.TempPath(".txt")
         Using ui As New UI
             Dim entry = VatTests.NewGrid(ui, sType, iCols, {sCells.Split(","c)})
             entry.txtComment.Text = "field trial"
@@ -55,7 +51,7 @@ Public Class SaveTests
 
     <Fact>
     Public Sub SaveAsVatSwitchesTheWorkFile()
-        Dim sFile = TempFile(".vat")
+        Dim sFile = UI.TempPath(".vat")
         Using ui As New UI
             Dim entry = VatTests.NewGrid(ui, "Binary", 2, {({"a", "1", "0"})})
             SaveAs(ui, 1, sFile, 0)
@@ -70,7 +66,7 @@ Public Class SaveTests
 
     <Fact>
     Public Sub SaveAsRefusesAMissingSourceOrDelimiterAndAnEmptyCellCanCancelTheText()
-        Dim sFile = TempFile(".txt")
+        Dim sFile = UI.TempPath(".txt")
         Using ui As New UI
             VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", ""})})
             ui.Answer(Sub(f)

@@ -1,7 +1,7 @@
 Public Class TransformationTests
     Implements IDisposable
 
-    Private ReadOnly mFolder As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString("N"))
+    Private ReadOnly mFolder As String = UI.TempPath("")
 
     Public Sub New()
         Directory.CreateDirectory(mFolder)
@@ -184,7 +184,7 @@ End Class
 Public Class TransformationReaderTests
     <Fact>
     Public Sub TheReadersGiveWhatTheDataEntryWindowSaved()
-        Dim sFile = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString("N") & ".vat")
+        Dim sFile = UI.TempPath(".vat")
         TransformationTests.SaveVat(sFile, "Regular", 3, "r1,1,5,9;r2,4,3,7")
         Dim oCommon As New Common.clsCommonFunction
         With oCommon
@@ -202,7 +202,7 @@ Public Class TransformationReaderTests
             Assert.Equal("4.5", .getCutOffValue(sFile))
             Assert.Equal({"r1", "r2"}, .getRowsName(sFile))
 
-            Dim sSet = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString("N") & ".xml")
+            Dim sSet = UI.TempPath(".xml")
             File.WriteAllText(sSet, "<PARAMETERS><COLUMNS><COLUMN><NAME>Lr1</NAME></COLUMN><COLUMN><NAME>Lr9</NAME></COLUMN></COLUMNS></PARAMETERS>")
             .setXmlNode("DATA/PARAMETRS/DIFFERENTIALSETFILEPATH", sSet, sFile)
             Assert.Equal(" ,Lr1,Lr9", .getColomnNameFromDeferentionalSet(sFile))

@@ -78,6 +78,11 @@ Public Class UI
         Return CType(oForm.Controls.Find(sName, True)(0), T)
     End Function
 
+    ''' <summary>A new file name in the temporary folder, with this extension ("" for a folder).</summary>
+    Public Shared Function TempPath(ByVal sExtension As String) As String
+        Return Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString("N") & sExtension)
+    End Function
+
     ''' <summary>The table the grid shows, whether its DataSource is a DataTable or a DataView.</summary>
     Public Shared Function Table(ByVal oGrid As DataGrid) As DataTable
         If TypeOf oGrid.DataSource Is DataView Then Return CType(oGrid.DataSource, DataView).Table

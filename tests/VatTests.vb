@@ -27,7 +27,7 @@ Public Class VatTests
     <InlineData("Octal", 2, "a,17;b,05", 3)>
     <InlineData("Hexadecimal", 2, "a,1F;b,A0", 4)>
     Public Sub ASavedFileReopensWithItsTypeNamesValuesAndComment(sType As String, iCols As Integer, sCells As String, iType As Integer)
-        Dim sFile = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString("N") & ".vat")
+        Dim sFile = UI.TempPath(".vat")
         Using ui As New UI
             Dim rows = sCells.Split(";"c).Select(Function(r) r.Split(","c)).ToArray
             Dim entry = NewGrid(ui, sType, iCols, rows)
