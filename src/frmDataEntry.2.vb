@@ -395,6 +395,7 @@ Partial Public Class frmDataEntry
 
         If nCmd = vbYes Then
 
+            EndEditDataEntryDataGrid()
             myCurView = DataEntryDataGrid.DataSource
 
             If sAnser.Equals("All") = True Then

@@ -53,6 +53,7 @@ Partial Public Class frmDataEntry
                     End If
                     mvarWizardClass.FileType = "txt"
                     mvarWizardClass.FilePath = sFilePath
+                    If iPressedButton <> 7 Then mvarWizardClass.ColumnDelimiter = sColumnDelmiter
                 End If
             Case "RndNameFile"
         End Select
@@ -398,6 +399,7 @@ Partial Public Class frmDataEntry
         Dim sOldValue() As String
         Dim sOldRowValue() As String
 
+        EndEditDataEntryDataGrid()
         ' With no rows there is no current row to insert before, so the insert is refused.
         If table.Table.Rows.Count = 0 Then
             MsgBox(oMessages.getMessageDescription("MESSAGES/FORMSMESSAGES/DATAENTRY/M200411",

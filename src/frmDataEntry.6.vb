@@ -552,6 +552,7 @@ Partial Public Class frmDataEntry
 		Dim myStrArray() As String
 		Dim sNewRowName As String
 
+		EndEditDataEntryDataGrid()
 		'Get The name of the New Row
 
 		sNewRowName = getNewRowName()

@@ -12,6 +12,7 @@ Partial Public Class frmDataEntry
 		Dim findx As Boolean = False
 		Dim tblDataView As DataView
 		Dim strMsg As String
+		EndEditDataEntryDataGrid()
 		If bAllowReplace Then
 			tblDataView = DataEntryDataGrid.DataSource
 			For Each row As DataRow In tblDataView.Table.Rows
@@ -73,6 +74,7 @@ Partial Public Class frmDataEntry
         Dim myColumn() As String
         Dim myRowData() As String = Nothing
 
+        EndEditDataEntryDataGrid()
         tblDataView = DataEntryDataGrid.DataSource
         ' With no rows myRowData stays Nothing, and the checks further down skip rebuilding rows.
         If tblDataView.Table.Rows.Count > 0 Then ReDim Preserve myRowData(tblDataView.Table.Rows.Count - 1)

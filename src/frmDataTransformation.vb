@@ -1260,7 +1260,10 @@ Public Class frmDataTransformation
         For i = 0 To allFiles.Length - 1
             sFileName = allFiles(i)
             If setCutOffValueCollection(sFileName) Then
-                lstFilesToRun.Items.Add(sFileName)
+                With lstFilesToRun
+                    .Items.Add(sFileName)
+                    .SelectedIndex = .Items.Count - 1
+                End With
                 lstFiles.Items.RemoveAt(getCurrentIndex(sFileName))
                 sFullFilename = sFilePath + sFileName
                 ConvertDecodeData(sFullFilename)

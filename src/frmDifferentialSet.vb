@@ -780,6 +780,7 @@ Partial Public Class frmDifferentialSet
 
                 myDataTableConv.DefaultView.AllowNew = False
                 .DataSource = myDataTableConv.DefaultView
+                txtRowsNumber.Text = CStr(myDataTableConv.Rows.Count)
                 ' This re-selects the same index, which now holds the inserted blank row.
                 .CurrentRowIndex = currentRowIndexrowIndex
                 .Select(currentRowIndexrowIndex)

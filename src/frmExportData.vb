@@ -141,6 +141,7 @@ Public Class frmExportData
 
         '**** Set path in text box file name
         Me.txtFileName.Text = sSavePath
+        mvarLengthPath = Me.txtFileName.Text.Trim.Length
 
         'Set save path
         goConfig.FilePathSaveAs = sSavePath

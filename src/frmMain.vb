@@ -71,86 +71,87 @@ Public Class frmMain
     End Sub
 
     Private Sub mnuSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSave.Click
-        ActiveDataEntry.SetDataExportVAT("", 0, "Save")
+        ActiveDataEntry?.SetDataExportVAT("", 0, "Save")
     End Sub
 
     Private Sub mnuExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExcel.Click
-        ActiveDataEntry.DataEntryExcel()
+        ActiveDataEntry?.DataEntryExcel()
     End Sub
 
     Private Sub mnuInsertRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInsertRow.Click
-        ActiveDataEntry.InsertRow()
+        ActiveDataEntry?.InsertRow()
     End Sub
 
     Private Sub mnuAddRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAddRow.Click
-        ActiveDataEntry.AddRow()
+        ActiveDataEntry?.AddRow()
     End Sub
 
     Private Sub mnuDelRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDelRow.Click
-        ActiveDataEntry.DelRow()
+        ActiveDataEntry?.DelRow()
     End Sub
 
     Private Sub mnuInsertCol_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInsertCol.Click
-        ActiveDataEntry.InsertCol()
+        ActiveDataEntry?.InsertCol()
     End Sub
 
     Private Sub mnuAddCol_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAddCol.Click
-        ActiveDataEntry.AddCol()
+        ActiveDataEntry?.AddCol()
     End Sub
 
     Private Sub mnuDelCol_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDelCol.Click
-        ActiveDataEntry.DelCol()
+        ActiveDataEntry?.DelCol()
     End Sub
 
     Private Sub mnuRenameRows_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRenameRows.Click
-        ActiveDataEntry.RenameRowNameInGrid()
+        ActiveDataEntry?.RenameRowNameInGrid()
     End Sub
 
     Private Sub mnuRenameCols_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRenameCols.Click
-        ActiveDataEntry.RenameColumnNameInGrid()
+        ActiveDataEntry?.RenameColumnNameInGrid()
     End Sub
 
     Private Sub mnuTransposition_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTransposition.Click
-        ActiveDataEntry.Transposition()
+        ActiveDataEntry?.Transposition()
     End Sub
 
     Private Sub mnuReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuReset.Click
-        ActiveDataEntry.GoReset()
+        ActiveDataEntry?.GoReset()
     End Sub
 
     Private Sub mnuZeroOne_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuZeroOne.Click
-        ActiveDataEntry.ZeroOneTranformation()
+        ActiveDataEntry?.ZeroOneTranformation()
     End Sub
 
     Private Sub mnuFindInvalid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFindInvalid.Click
-        ActiveDataEntry.FindInvalidCell()
+        ActiveDataEntry?.FindInvalidCell()
     End Sub
 
     Private Sub mnuListInvalid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuListInvalid.Click
-        ActiveDataEntry.ListInvalidCell()
+        ActiveDataEntry?.ListInvalidCell()
     End Sub
 
     Private Sub mnuDelMissingCols_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDelMissingCols.Click
-        ActiveDataEntry.DelMissingDataCol()
+        ActiveDataEntry?.DelMissingDataCol()
     End Sub
 
     Private Sub mnuDelMissingRows_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDelMissingRows.Click
-        ActiveDataEntry.DelMissingDataRow()
+        ActiveDataEntry?.DelMissingDataRow()
     End Sub
 
     Private Sub mnuDelInvalidRows_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDelInvalidRows.Click
-        ActiveDataEntry.DeleteRowInGrid()
+        ActiveDataEntry?.DeleteRowInGrid()
     End Sub
 
     Private Sub mnuSetParameters_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetParameters.Click
-        ActiveDataEntry.SetParametrs()
+        ActiveDataEntry?.SetParametrs()
     End Sub
 
     Private Sub mnuSetMaxAndMin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetMaxAndMin.Click
-        ActiveDataEntry.SetMaxAndMin()
+        ActiveDataEntry?.SetMaxAndMin()
     End Sub
 
     Private Sub mnuSaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSaveAs.Click
+        If ActiveDataEntry Is Nothing Then Exit Sub
         Dim frmExport As New frmExportData
         frmExport.ShowDialog()
         With frmExport
@@ -164,6 +165,7 @@ Public Class frmMain
     End Sub
 
     Private Sub mnuReplace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuReplace.Click
+        If ActiveDataEntry Is Nothing Then Exit Sub
         Dim frmFind As New frmReplace
         frmFind.WizardClass = ActiveDataEntry.WizardClass
         frmFind.ShowDialog()
@@ -173,6 +175,7 @@ Public Class frmMain
     End Sub
 
     Private Sub mnuFillEmpty_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFillEmpty.Click
+        If ActiveDataEntry Is Nothing Then Exit Sub
         Dim frmFill As New frmFillEmptyCell
         frmFill.WizardClass = ActiveDataEntry.WizardClass
         frmFill.ShowDialog()
@@ -180,11 +183,12 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' The data-entry window the data-entry menu acts on.
+    ''' The data-entry window the data-entry menu acts on, or Nothing when the active child is
+    ''' another window.
     ''' </summary>
     Private ReadOnly Property ActiveDataEntry() As frmDataEntry
         Get
-            Return CType(Me.ActiveMdiChild, frmDataEntry)
+            Return TryCast(Me.ActiveMdiChild, frmDataEntry)
         End Get
     End Property
 

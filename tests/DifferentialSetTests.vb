@@ -39,6 +39,7 @@ Public Class DifferentialSetTests
                 Assert.Equal("1Lr9,2c3,3", Names(grid))
                 UI.Find(Of Button)(form, "cmdInsertRow").PerformClick()
                 Assert.Equal("1,2Lr9,3c3,4", Names(grid))
+                Assert.Equal("4", UI.Find(Of Control)(form, "txtRowsNumber").Text)
 
                 UI.Find(Of Button)(form, "cmdExcel").PerformClick()
                 Assert.True(File.Exists("C:\1.xls"))

@@ -33,7 +33,7 @@ Public Class InvalidTests
                       End Sub)
             ui.Main.mnuListInvalid.PerformClick()
             Assert.Equal({"The list was saved."}, ui.Messages)
-            Assert.EndsWith(vbCrLf & "2" & vbTab & "b" & vbTab & "Col2" & vbTab & "2" & vbTab & vbCrLf, File.ReadAllText(sFile))
+            Assert.EndsWith(vbCrLf & "Row" & vbTab & "Row name" & vbTab & "Column name" & vbTab & "Column" & vbTab & vbCrLf & "2" & vbTab & "b" & vbTab & "Col2" & vbTab & "2" & vbTab & vbCrLf, File.ReadAllText(sFile))
         End Using
         File.Delete(sFile)
     End Sub

@@ -14,6 +14,19 @@ Public Class MenuTests
     End Sub
 
     <Fact>
+    Public Sub TheDataEntryMenuDoesNothingWhileAnotherWindowIsActive()
+        Using ui As New UI
+            VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", "2"})})
+            ui.Main.mnuNew.PerformClick()
+            For Each oItem As MenuItem In ui.Main.mnuDataEntry.MenuItems
+                oItem.PerformClick()
+            Next
+            Assert.Equal("a,1,2", UI.Cells(Grid(ui)))
+            Assert.Empty(ui.Messages)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TranspositionSwapsRowsAndColumns()
         Using ui As New UI
             VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", "2"}), ({"b", "3", "4"})})
@@ -26,13 +39,14 @@ Public Class MenuTests
     Public Sub ResetAllEmptiesEveryValue()
         Using ui As New UI
             Dim entry = VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", "2"}), ({"b", "3", "4"})})
-            entry.DataEntryDataGrid.CurrentCell = New DataGridCell(0, 1)
+            UI.TypeInCell(entry.DataEntryDataGrid, 0, 1, "7")
             ui.Answer(Sub(f)
                           UI.Find(Of RadioButton)(f, "RdoAll").Checked = True
                           UI.Find(Of Button)(f, "cmdOk").PerformClick()
                       End Sub)
             ui.Press("Yes")
             ui.Main.mnuReset.PerformClick()
+            entry.DataEntryDataGrid.CurrentCell = New DataGridCell(1, 2)
             Assert.Equal("a,,;b,,", UI.Cells(Grid(ui)))
         End Using
     End Sub
@@ -40,7 +54,8 @@ Public Class MenuTests
     <Fact>
     Public Sub ReplaceChangesEveryMatchingValue()
         Using ui As New UI
-            VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", "2"}), ({"b", "2", "4"})})
+            Dim entry = VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", "2"}), ({"b", "3", "4"})})
+            UI.TypeInCell(entry.DataEntryDataGrid, 1, 1, "2")
             ui.Answer(Sub(f)
                           UI.Find(Of Control)(f, "txtFind").Text = "2"
                           UI.Find(Of Control)(f, "txtReplace").Text = "5"

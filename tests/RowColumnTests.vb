@@ -15,14 +15,16 @@ Public Class RowColumnTests
     Public Sub RowsAreAddedInsertedAndDeleted()
         Using ui As New UI
             Dim entry = VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", "2"}), ({"b", "3", "4"})})
+            UI.TypeInCell(entry.DataEntryDataGrid, 1, 1, "7")
             GiveName(ui, "c")
             ui.Main.mnuAddRow.PerformClick()
+            UI.TypeInCell(entry.DataEntryDataGrid, 0, 2, "8")
             GiveName(ui, "z")
             ui.Main.mnuInsertRow.PerformClick()
-            Assert.Equal("z,,;a,1,2;b,3,4;c,,", UI.Cells(UI.Table(entry.DataEntryDataGrid)))
+            Assert.Equal("z,,;a,1,8;b,7,4;c,,", UI.Cells(UI.Table(entry.DataEntryDataGrid)))
             ui.Press("Yes")
             ui.Main.mnuDelRow.PerformClick()
-            Assert.Equal("a,1,2;b,3,4;c,,", UI.Cells(UI.Table(entry.DataEntryDataGrid)))
+            Assert.Equal("a,1,8;b,7,4;c,,", UI.Cells(UI.Table(entry.DataEntryDataGrid)))
             Assert.Equal("3", entry.txtRows.Text)
         End Using
     End Sub
@@ -84,6 +86,7 @@ Public Class RowColumnTests
                           UI.Find(Of Button)(f, "cmdOk").PerformClick()
                       End Sub)
             ui.Main.mnuRenameRows.PerformClick()
+            UI.TypeInCell(entry.DataEntryDataGrid, 0, 2, "6")
             ui.Answer(Sub(f)
                           UI.Table(UI.Find(Of DataGrid)(f, "DataGrid1")).Rows(0)(1) = "height"
                           UI.Find(Of Button)(f, "cmdOk").PerformClick()
@@ -91,7 +94,7 @@ Public Class RowColumnTests
             ui.Main.mnuRenameCols.PerformClick()
             Dim table = UI.Table(entry.DataEntryDataGrid)
             Assert.Equal(" ,height,Col2", Captions(table))
-            Assert.Equal("a,1,2;beta,3,4", UI.Cells(table))
+            Assert.Equal("a,1,6;beta,3,4", UI.Cells(table))
         End Using
     End Sub
 

@@ -50,6 +50,22 @@ Public Class SaveTests
     End Sub
 
     <Fact>
+    Public Sub SaveAfterSaveAsTextRewritesTheTextFileWithItsDelimiter()
+        Dim sFile = UI.TempPath(".txt")
+        Using ui As New UI
+            Dim entry = VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", "2"})})
+            SaveAs(ui, 2, sFile, 2)
+            ui.Main.mnuSaveAs.PerformClick()
+            UI.Table(entry.DataEntryDataGrid).Rows(0)(1) = "5"
+            ui.Press("Yes")
+            ui.Main.mnuSave.PerformClick()
+            Assert.Equal(" ;Col1;Col2" & vbCrLf & "a;5;2" & vbCrLf, File.ReadAllText(sFile))
+            Assert.Equal(" File saved. ", ui.Messages.Last)
+        End Using
+        File.Delete(sFile)
+    End Sub
+
+    <Fact>
     Public Sub SaveAsVatSwitchesTheWorkFile()
         Dim sFile = UI.TempPath(".vat")
         Using ui As New UI
@@ -70,19 +86,20 @@ Public Class SaveTests
         Using ui As New UI
             VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", ""})})
             ui.Answer(Sub(f)
-                          UI.Find(Of Control)(f, "txtFileName").Text = sFile
                           UI.Find(Of Button)(f, "cmdOk").PerformClick()
                           UI.Find(Of ComboBox)(f, "cboDataSource").SelectedIndex = 2
+                          UI.Find(Of Button)(f, "cmdOk").PerformClick()
+                          UI.Find(Of Control)(f, "txtFileName").Text = sFile
                           UI.Find(Of Button)(f, "cmdOk").PerformClick()
                           UI.Find(Of Button)(f, "cmdCancel").PerformClick()
                       End Sub)
             ui.Main.mnuSaveAs.PerformClick()
-            Assert.Equal({"Choose the data source.", "Choose the column delimiter."}, ui.Messages)
+            Assert.Equal({"Choose the data source.", "Enter the file name.", "Choose the column delimiter."}, ui.Messages)
             SaveAs(ui, 2, sFile, 2)
             ui.Answer(Sub(f) UI.Find(Of Button)(f, "cmdCancel").PerformClick())
             ui.Main.mnuSaveAs.PerformClick()
             Assert.False(File.Exists(sFile))
-            Assert.Equal(2, ui.Messages.Count)
+            Assert.Equal(3, ui.Messages.Count)
         End Using
     End Sub
 End Class

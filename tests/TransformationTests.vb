@@ -107,6 +107,27 @@ Public Class TransformationTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AllFilesMovedToRunAreDecodedWithTheirOwnCutOff()
+        SaveVat(Path.Combine(mFolder, "r.vat"), "Regular", 2, "r1,1,9")
+        SaveVat(Path.Combine(mFolder, "t.vat"), "Binary", 2, "t1,1,0;t2,0,1")
+        Using ui As New UI
+            Dim form = Open(ui)
+            UI.Find(Of ListBox)(form, "lstFiles").SelectedIndex = 0
+            ui.Answer(Sub(f)
+                          UI.Find(Of Control)(f, "txtToMin").Text = "5"
+                          UI.Find(Of Button)(f, "cmdApplay").PerformClick()
+                          UI.Find(Of Button)(f, "cmdOk").PerformClick()
+                      End Sub)
+            UI.Find(Of Button)(form, "btnToRun").PerformClick()
+            UI.Find(Of Button)(form, "btnToRunAll").PerformClick()
+            Assert.Equal("r.vat|t.vat", Items(UI.Find(Of ListBox)(form, "lstFilesToRun")))
+            Assert.Equal("r1,0,1", Node("r.vat", "DATA/DATADECODE"))
+            Assert.Equal("t1,1,0;t2,0,1", Node("t.vat", "DATA/DATADECODE"))
+            Assert.Equal("", Node("t.vat", "DATA/DECODEPARAMETRS/DECODEPARAMETR/CUTOFFVALUE"))
+        End Using
+    End Sub
+
     <Theory>
     <InlineData("Binary", 3, "r1,1,0,1;r2,0,1,1", "r1,1,0,1;r2,0,1,1", "r1,5,5,5,5;r2,6,3,6,6")>
     <InlineData("Octal", 2, "r1,17;r2,05", "r1,1,0,0,1,1,1;r2,0,0,0,1,0,1", "r1,17,47,93,57;r2,05,05,82,40")>

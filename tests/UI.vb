@@ -73,6 +73,14 @@ Public Class UI
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Types the text into the grid's cell as a user does; the cell is left still being edited.</summary>
+    Public Shared Sub TypeInCell(ByVal oGrid As DataGrid, ByVal iRow As Integer, ByVal iCol As Integer, ByVal sText As String)
+        oGrid.CurrentCell = New DataGridCell(iRow, iCol)
+        Dim oBox = CType(oGrid.TableStyles(0).GridColumnStyles(iCol), DataGridTextBoxColumn).TextBox
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(oBox, {New KeyPressEventArgs(sText(0))})
+        oBox.Text = sText
+    End Sub
+
     ''' <summary>The control of this name on the form.</summary>
     Public Shared Function Find(Of T As Control)(ByVal oForm As Form, ByVal sName As String) As T
         Return CType(oForm.Controls.Find(sName, True)(0), T)
