@@ -135,9 +135,7 @@ Public Class CellEditingTests
     Private Shared Function Refused(entry As DataEntry.frmDataEntry, sText As String, cKey As Char) As Boolean
         Dim oBox = CType(entry.DataEntryDataGrid.TableStyles(0).GridColumnStyles(1), DataGridTextBoxColumn).TextBox
         oBox.Text = sText
-        Dim e As New KeyPressEventArgs(cKey)
-        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oBox, {e})
-        Return e.Handled
+        Return UI.PressKey(oBox, cKey)
     End Function
 
     <Theory>

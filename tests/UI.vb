@@ -77,9 +77,16 @@ Public Class UI
     Public Shared Sub TypeInCell(ByVal oGrid As DataGrid, ByVal iRow As Integer, ByVal iCol As Integer, ByVal sText As String)
         oGrid.CurrentCell = New DataGridCell(iRow, iCol)
         Dim oBox = CType(oGrid.TableStyles(0).GridColumnStyles(iCol), DataGridTextBoxColumn).TextBox
-        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(oBox, {New KeyPressEventArgs(sText(0))})
+        PressKey(oBox, sText(0))
         oBox.Text = sText
     End Sub
+
+    ''' <summary>A key typed into the box; True when the box refused it.</summary>
+    Public Shared Function PressKey(ByVal oBox As Control, ByVal cKey As Char) As Boolean
+        Dim e As New KeyPressEventArgs(cKey)
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(oBox, {e})
+        Return e.Handled
+    End Function
 
     ''' <summary>The control of this name on the form.</summary>
     Public Shared Function Find(Of T As Control)(ByVal oForm As Form, ByVal sName As String) As T
