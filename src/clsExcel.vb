@@ -51,8 +51,8 @@ Public Class clsExcel
         oMessages = New Common.clsMessages
         oMessages = common.clsMessages.getInstance
 
-        ' An empty table writes nothing and does not start Excel.
-        If IsNothing(DataGridProvideName) = True Or DataGridProvideName.DataSource.Table.Rows.Count = 0 Then
+        ' No grid, no source or an empty table writes nothing and does not start Excel.
+        If IsNothing(DataGridProvideName) = True OrElse DataGridProvideName.DataSource Is Nothing OrElse DataGridProvideName.DataSource.Table.Rows.Count = 0 Then
             Exit Sub
         End If
 
@@ -70,21 +70,21 @@ Public Class clsExcel
         htmlFile.Append("</TR>").Append(vbNewLine)
         htmlFile.Append("<TR>").Append(vbNewLine)
         htmlFile.Append("<TD>").Append(oMessages.getMessageDescription(sKey & "M300050", "M300050")).Append("</TD>")
-        htmlFile.Append("<TD colspan=3>").Append(name).Append("</TD>")
+        htmlFile.Append("<TD colspan=3>").Append(Net.WebUtility.HtmlEncode(name)).Append("</TD>")
         htmlFile.Append("<TD>").Append(oMessages.getMessageDescription(sKey & "M300060", "M300060")).Append("</TD>")
-        htmlFile.Append("<TD colspan=3>").Append(country).Append("</TD>")
+        htmlFile.Append("<TD colspan=3>").Append(Net.WebUtility.HtmlEncode(country)).Append("</TD>")
         htmlFile.Append("</TR>").Append(vbNewLine)
         htmlFile.Append("<TR>").Append(vbNewLine)
         htmlFile.Append("<TD>").Append(oMessages.getMessageDescription(sKey & "M300070", "M300070")).Append("</TD>")
-        htmlFile.Append("<TD colspan=3>").Append(pathogen).Append("</TD>")
+        htmlFile.Append("<TD colspan=3>").Append(Net.WebUtility.HtmlEncode(pathogen)).Append("</TD>")
         htmlFile.Append("<TD>").Append(oMessages.getMessageDescription(sKey & "M300090", "M300090")).Append("</TD>")
-        htmlFile.Append("<TD colspan=3>").Append(reference).Append("</TD>")
+        htmlFile.Append("<TD colspan=3>").Append(Net.WebUtility.HtmlEncode(reference)).Append("</TD>")
         htmlFile.Append("</TR>").Append(vbNewLine)
         htmlFile.Append("<TR>").Append(vbNewLine)
         htmlFile.Append("<TD>").Append(oMessages.getMessageDescription(sKey & "M300080", "M300080")).Append("</TD>")
-        htmlFile.Append("<TD colspan=3>").Append(host).Append("</TD>")
+        htmlFile.Append("<TD colspan=3>").Append(Net.WebUtility.HtmlEncode(host)).Append("</TD>")
         htmlFile.Append("<TD>").Append(oMessages.getMessageDescription(sKey & "M300105", "M300105")).Append("</TD>")
-        htmlFile.Append("<TD colspan=3>").Append(author).Append("</TD>")
+        htmlFile.Append("<TD colspan=3>").Append(Net.WebUtility.HtmlEncode(author)).Append("</TD>")
         htmlFile.Append("</TR>").Append(vbNewLine)
         htmlFile.Append("</TABLE>").Append(vbNewLine)
         html = htmlFile.ToString
@@ -97,8 +97,8 @@ Public Class clsExcel
 
     ''' <summary>
     ''' Builds an HTML page whose content-type meta names the Excel MIME type with UTF-8, writes it
-    ''' to a fixed .xls path and opens it in Excel. It always returns an empty string; the result is
-    ''' the opened file.
+    ''' to an .xls file in the temporary folder and opens it in Excel. It always returns an empty
+    ''' string; the result is the opened file.
     ''' </summary>
     Private Function getHtmlForExcel(ByRef DataGridProvideName As DataGrid, ByVal title As String) As String
         Dim html As StringBuilder = New StringBuilder
@@ -126,14 +126,19 @@ Public Class clsExcel
         html.Append("</BODY>").Append(vbNewLine)
         html.Append("</HTML>").Append(vbNewLine)
 
-        ' There is only ever one export file at this path, and each run replaces the previous one.
-        ' If Excel still has the previous export open, File.Delete throws an IOException, so that
-        ' workbook must be closed first.
-        If File.Exists("C:\1.xls") Then
-            File.Delete("C:\1.xls")
-        End If
+        ' Each run replaces the previous export in the user's temporary folder. If Excel still has
+        ' the previous export open, File.Delete throws an IOException, and this export gets a
+        ' file of its own.
+        Dim sFile As String = Path.Combine(Path.GetTempPath(), "1.xls")
+        Try
+            If File.Exists(sFile) Then
+                File.Delete(sFile)
+            End If
+        Catch ex As IOException
+            sFile = Path.Combine(Path.GetTempPath(), Path.ChangeExtension(Path.GetRandomFileName(), ".xls"))
+        End Try
 
-        Dim oIOFiles As clsIOFiles = New clsIOFiles("C:\1.xls")
+        Dim oIOFiles As clsIOFiles = New clsIOFiles(sFile)
 
         oIOFiles.Xml = html.ToString
         oIOFiles.WriteFile()
@@ -141,7 +146,7 @@ Public Class clsExcel
         Dim xlApp
         ' Excel is started as a new COM instance for each export.
         xlApp = CreateObject("Excel.Application")
-        xlApp.Workbooks.Open("C:\1.xls")
+        xlApp.Workbooks.Open(sFile)
         xlApp.Application.Visible = True
 
         ' Only the reference is released. Excel keeps running with the file open for the user.
@@ -168,7 +173,7 @@ Public Class clsExcel
         html.Append("<TD>").Append("&nbsp;").Append("</TD>")
 
         For Each column In gridSource.Table.Columns
-            html.Append("<TD style='font-weight:bold;'>").Append("<font size='4'>").Append(column.Caption).Append("</font></TD>")
+            html.Append("<TD style='font-weight:bold;'>").Append("<font size='4'>").Append(Net.WebUtility.HtmlEncode(column.Caption)).Append("</font></TD>")
         Next
 
         html.Append("</TR>").Append(vbNewLine)
@@ -179,9 +184,9 @@ Public Class clsExcel
             html.Append("<TD>").Append("&nbsp;").Append("</TD>")
 
             For i = 0 To row.ItemArray.Length - 1
-                ' Values go through StringBuilder.Append(Object), so each cell shows the value's
-                ' ToString text; DBNull appears as an empty cell.
-                html.Append("<TD>").Append(row.ItemArray(i)).Append("</TD>")
+                ' Each cell shows the value's ToString text, encoded for HTML; DBNull appears as an
+                ' empty cell.
+                html.Append("<TD>").Append(Net.WebUtility.HtmlEncode(row.ItemArray(i).ToString)).Append("</TD>")
             Next
 
             html.Append("</TR>").Append(vbNewLine)
@@ -224,7 +229,7 @@ Public Class clsExcel
                 With .Range(.Cells(1, 3), .Cells(1, 15))
                     .Merge()
                     .Value = ws1.Name
-                    .Font.Name = "Aerial"
+                    .Font.Name = "Arial"
                     .Font.Bold = True
                     .Font.Size = 10
                 End With
@@ -320,7 +325,7 @@ Public Class clsExcel
                 With .Range(.Cells(1, 3), .Cells(1, 20))
                     .Merge()
                     .Value = sFilePath
-                    .Font.Name = "Aerial"
+                    .Font.Name = "Arial"
                     .Font.Bold = True
                     .Font.Size = 10
                 End With
@@ -368,7 +373,7 @@ Public Class clsExcel
                 With .Range(.Cells(1, 3), .Cells(1, 20))
                     .Merge()
                     .Value = sFilePath
-                    .Font.Name = "Aerial"
+                    .Font.Name = "Arial"
                     .Font.Bold = True
                     .Font.Size = 10
                 End With
@@ -410,7 +415,7 @@ Public Class clsExcel
                 With .Range(.Cells(1, 3), .Cells(1, 20))
                     .Merge()
                     .Value = sFilePath
-                    .Font.Name = "Aerial"
+                    .Font.Name = "Arial"
                     .Font.Bold = True
                     .Font.Size = 10
                 End With
@@ -453,7 +458,7 @@ Public Class clsExcel
                 With .Range(.Cells(1, 3), .Cells(1, 20))
                     .Merge()
                     .Value = sFilePath
-                    .Font.Name = "Aerial"
+                    .Font.Name = "Arial"
                     .Font.Bold = True
                     .Font.Size = 10
                 End With

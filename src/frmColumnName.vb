@@ -121,9 +121,10 @@ Public Class frmColumnName
 
                 Dim dvwToCol As New DataView(dtsToGrid)
 
-                ' Blocking new rows keeps the row count equal to the number of array slots that
-                ' cmdOk_Click writes back.
+                ' Blocking new and deleted rows keeps the row count equal to the number of array
+                ' slots that cmdOk_Click writes back.
                 dvwToCol.AllowNew = False
+                dvwToCol.AllowDelete = False
                 .DataSource = dvwToCol
 
             End With

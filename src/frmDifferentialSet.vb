@@ -381,11 +381,11 @@ Partial Public Class frmDifferentialSet
                 oFile = New Common.cIOFiles.clsIOFiles(sFile)
                 oFile.ReadFile()
                 sFile = oFile.Xml
-                doc.LoadXml(oFile.Xml)
                 Dim sMappingName As String = ""
 
                 With doc
                     Try
+                        .LoadXml(oFile.Xml)
                         RowNode = .SelectSingleNode("PARAMETERS")
                         With RowNode
                             txtName.Text = .SelectSingleNode("NAME").InnerText
@@ -651,7 +651,8 @@ Partial Public Class frmDifferentialSet
             ' With no rows there is nothing to select, so nothing happens.
             If .Rows.Count > 0 Then
                 currentRowIndexrowIndex = DataGridProvideName.CurrentRowIndex
-                DRowSelect = .Rows.Item(currentRowIndexrowIndex)
+                ' The grid's index counts rows in the view's order, which a sort changes.
+                DRowSelect = CType(DataGridProvideName.DataSource, DataView)(currentRowIndexrowIndex).Row
                 sMsg = oMessages.getMessageDescription(XmlMessagesNode & "M300270", " Are you sure delete row number ") & DRowSelect.Item(0)
                 i = MsgBox(sMsg, MsgBoxStyle.ApplicationModal + MsgBoxStyle.YesNo + MsgBoxStyle.Question, sTitleToMesegeBox)
                 If Not i = MsgBoxResult.Yes Then
@@ -737,17 +738,17 @@ Partial Public Class frmDifferentialSet
             ' Fill new array...
             '**************************************************************************************
             j = 0
-            ' Each row is flattened to comma-joined text and split again below. When the loop
-            ' reaches the current row index, a row of empty values is written first, so the blank
-            ' row lands above the current row. For example, with 3 rows and the cursor on the
-            ' second, the slots become row 1, blank, row 2, row 3.
-            For Each oDataRow In myDataView.Table.Rows
+            ' Each row, in the order shown, is flattened to tab-joined text and split again below.
+            ' When the loop reaches the current row index, a row of empty values is written first,
+            ' so the blank row lands above the current row. For example, with 3 rows and the cursor
+            ' on the second, the slots become row 1, blank, row 2, row 3.
+            For Each oDataRow In myDataView.ToTable.Rows
                 If j = currentRowIndexrowIndex Then
                     ReDim sRow(myDataView.Table.Columns.Count - 1)
-                    sNewRow(j) = Join(sRow, ",")
+                    sNewRow(j) = Join(sRow, vbTab)
                     j = j + 1
                 End If
-                sNewRow(j) = Join(oDataRow.ItemArray, ",")
+                sNewRow(j) = Join(oDataRow.ItemArray, vbTab)
                 j = j + 1
             Next oDataRow
 
@@ -771,7 +772,7 @@ Partial Public Class frmDifferentialSet
 
                 For j = 0 To sNewRow.Length - 1
                     ReDim sRow(2)
-                    sSplit = sNewRow(j).Split(","c)
+                    sSplit = sNewRow(j).Split(ControlChars.Tab)
                     ' The first field is overwritten with the new position, so numbering always
                     ' runs from 1 without gaps after the insert.
                     sSplit(0) = j + 1

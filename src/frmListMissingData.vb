@@ -146,12 +146,16 @@ Public Class frmListMissingData
                 Next Column
 
                 objStringBuilder.Append(vbCrLf)
-                ' Every row writes all four detail fields, whatever the data type.
+                ' Every row writes the fields the grid shows for the data type.
                 For iCounter = 0 To mvarArrMissingData.Length - 1
                     objStringBuilder.Append(mvarArrMissingData(iCounter).RowNumber).Append(vbTab)
                     objStringBuilder.Append(mvarArrMissingData(iCounter).RowName).Append(vbTab)
-                    objStringBuilder.Append(mvarArrMissingData(iCounter).ColName).Append(vbTab)
-                    objStringBuilder.Append(mvarArrMissingData(iCounter).ColNumber).Append(vbTab).Append(vbCrLf)
+                    If mvarWizardClass.DataType = 1 Or mvarWizardClass.DataType = 2 Then
+                        objStringBuilder.Append(mvarArrMissingData(iCounter).ColName).Append(vbTab)
+                        objStringBuilder.Append(mvarArrMissingData(iCounter).ColNumber).Append(vbTab).Append(vbCrLf)
+                    Else
+                        objStringBuilder.Append(mvarArrMissingData(iCounter).Value).Append(vbTab).Append(vbCrLf)
+                    End If
 
                 Next
             End With

@@ -100,8 +100,8 @@ Public Class frmReplace
         ' read here.
         If mvarWizardClass.DataType = clsWizard.enumDataType.NUMERIC Then
             ' Both bounds are inclusive. With MinValue 0 and MaxValue 100, 100 passes and 100.5 is
-            ' rejected.
-            If CSng(txtFind.Text) >= mvarWizardClass.MinValue And CSng(txtFind.Text) <= mvarWizardClass.MaxValue Then
+            ' rejected, as is text that is not a number.
+            If IsNumeric(txtFind.Text) AndAlso CSng(txtFind.Text) >= mvarWizardClass.MinValue AndAlso CSng(txtFind.Text) <= mvarWizardClass.MaxValue Then
             Else
                 'The value to find must fall within the specified range, inclusive: 
                 sStr = oMessages.getMessageDescription(XmlMessagesNode + "M309552", "M309552") + txtFind.Text
@@ -113,7 +113,7 @@ Public Class frmReplace
             ' A blank replacement skips the range check because a blank means delete rather than
             ' replace.
             If Not txtReplace.Text.Trim.Equals("") Then
-                If CSng(txtReplace.Text) >= mvarWizardClass.MinValue And CSng(txtReplace.Text) <= mvarWizardClass.MaxValue Then
+                If IsNumeric(txtReplace.Text) AndAlso CSng(txtReplace.Text) >= mvarWizardClass.MinValue AndAlso CSng(txtReplace.Text) <= mvarWizardClass.MaxValue Then
                 Else
                     'The replacement value must fall within the specified range, inclusive: 
                     sStr = oMessages.getMessageDescription(XmlMessagesNode + "M309554", "M309554") + txtReplace.Text

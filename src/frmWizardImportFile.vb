@@ -169,11 +169,10 @@ Public Class frmWizardImportFile
         ' -------------------- Set Data Type -----------------------------------
         Select Case mvarWizardClass.FileType
             Case "txt"
-                ' Assigns by list position, which matches ShortName only while all three entries
-                ' are present.
-                cboDataSource.SelectedIndex = eFileType.textFile
+                ' Selects by ShortName, which holds whether or not the middle entry is present.
+                cboDataSource.SelectedValue = CStr(eFileType.textFile)
             Case "vat"
-                cboDataSource.SelectedIndex = eFileType.xmlFile
+                cboDataSource.SelectedValue = CStr(eFileType.xmlFile)
         End Select
     End Sub
 

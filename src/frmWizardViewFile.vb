@@ -88,7 +88,7 @@ Public Class frmWizardViewFile
         Dim objXmlDocument As New Xml.XmlDocument 'new Xml document
         Dim objXmlNode As Xml.XmlNode 'define new XmlNode
         Dim XmlFromDB As String
-        Dim arrRowTemp() As String = Nothing
+        Dim arrRowTemp() As String = {""}
         Select Case mvarWizardClass.FileType
             Case Is = "txt"
                 Dim objfile As New Common.cIOFiles.clsIOFiles(mvarWizardClass.FilePath)
@@ -100,7 +100,8 @@ Public Class frmWizardViewFile
             Case Is = "xml"
                 objXmlDocument.Load(mvarWizardClass.FilePath)
                 objXmlNode = objXmlDocument.SelectSingleNode("DATA/DATAENTRY")
-                ' If the DATA/DATAENTRY node is absent, arrRowTemp stays Nothing.
+                ' If the DATA/DATAENTRY node is absent, arrRowTemp stays one empty line, as an empty
+                ' text file gives.
                 If Not objXmlNode Is Nothing Then
                     XmlFromDB = CStr(objXmlNode.InnerXml.Trim & "")
                     arrRowTemp = Split(XmlFromDB.Trim, vbCrLf)
@@ -298,7 +299,8 @@ Public Class frmWizardViewFile
             arrRow = arrRowTemp
         End If
 
-        If RdoOther.Checked = True Then
+        ' The delimiter is detected on the first fill only; a refill keeps the one the user chose.
+        If RdoOther.Checked = True Or mvarDelimiter IsNot Nothing Then
         Else
             If InStr(arrRow(0), ",") <> 0 Then
                 RdoComma.Checked = True
@@ -463,7 +465,7 @@ Public Class frmWizardViewFile
             If RdoOther.Enabled = True Then
                 ' mvarDelimiter is not Nothing here while Other is checked, because
                 ' RdoOther_CheckedChanged set it to "". It stays empty until Go is pressed.
-                If RdoOther.Checked = True And mvarDelimiter.Equals("") Then
+                If RdoOther.Checked = True AndAlso mvarDelimiter.Equals("") Then
                     Dim msg As String
                     msg = oMessages.getMessageDescription("MESSAGES/FORMSMESSAGES/FRMWIZARDVIEWFILE/M310272", "M310272")
                     MsgBox(msg, MsgBoxStyle.Critical, sTitleToMesegeBox)

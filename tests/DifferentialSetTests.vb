@@ -19,7 +19,7 @@ Public Class DifferentialSetTests
             UI.Find(Of Button)(form, "cmdGoSetGrid").PerformClick()
             Assert.Equal("1c1,2c2,3c3", Names(grid))
             UI.Table(grid).Rows(1)(1) = "Lr9"
-            UI.Table(grid).Rows(1)(2) = "resistant"
+            UI.Table(grid).Rows(1)(2) = "resistant, partly"
             UI.Find(Of Control)(form, "txtName").Text = sName
             UI.Find(Of Button)(form, "cmdSaveToFile").PerformClick()
             Dim sFile = Common.clsMessages.getInstance.common.DifferentialSetFilePath & sName & ".xml"
@@ -29,7 +29,7 @@ Public Class DifferentialSetTests
                 ' Saving selected the file, which reloads it.
                 Assert.Equal(sName & ".xml", UI.Find(Of ComboBox)(form, "cboFiles").Text)
                 Assert.Equal("1c1,2Lr9,3c3", Names(grid))
-                Assert.Equal("resistant", UI.Table(grid).Rows(1)(2))
+                Assert.Equal("resistant, partly", UI.Table(grid).Rows(1)(2))
 
                 UI.Find(Of Button)(form, "cmdAddRow").PerformClick()
                 Assert.Equal("1c1,2Lr9,3c3,4", Names(grid))
@@ -39,11 +39,22 @@ Public Class DifferentialSetTests
                 Assert.Equal("1Lr9,2c3,3", Names(grid))
                 UI.Find(Of Button)(form, "cmdInsertRow").PerformClick()
                 Assert.Equal("1,2Lr9,3c3,4", Names(grid))
+                Assert.Equal("resistant, partly", UI.Table(grid).Rows(1)(2))
                 Assert.Equal("4", UI.Find(Of Control)(form, "txtRowsNumber").Text)
 
                 UI.Find(Of Button)(form, "cmdExcel").PerformClick()
-                Assert.True(File.Exists("C:\1.xls"))
-                Assert.Contains("Lr9", File.ReadAllText("C:\1.xls"))
+                Assert.Contains("Lr9", File.ReadAllText(Path.Combine(Path.GetTempPath, "1.xls")))
+
+                ' Sorted by name, Del and Ins act on the row shown.
+                CType(grid.DataSource, DataView).Sort = "[" & UI.Table(grid).Columns(1).ColumnName & "] DESC"
+                grid.CurrentCell = New DataGridCell(0, 1)
+                ui.Press("Yes")
+                UI.Find(Of Button)(form, "cmdDelRow").PerformClick()
+                Assert.Equal("1,2c3,3", Names(grid))
+                CType(grid.DataSource, DataView).Sort = "[" & UI.Table(grid).Columns(1).ColumnName & "] DESC"
+                grid.CurrentCell = New DataGridCell(0, 1)
+                UI.Find(Of Button)(form, "cmdInsertRow").PerformClick()
+                Assert.Equal("1,2c3,3,4", Names(grid))
 
                 ' The set is offered by the parameters step, and gives the grid its columns.
                 ui.Press("OK")
@@ -74,6 +85,23 @@ Public Class DifferentialSetTests
                 File.Delete(sFile)
             End Try
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub ASetFileThatIsNotXmlLeavesAnEmptyForm()
+        Dim sFile = Common.clsMessages.getInstance.common.DifferentialSetFilePath & "Bad" & Guid.NewGuid.ToString("N").Substring(0, 8) & ".xml"
+        File.WriteAllText(sFile, "not a set")
+        Try
+            Using ui As New UI
+                Dim form = OpenSet(ui)
+                Dim sets = UI.Find(Of ComboBox)(form, "cboFiles")
+                sets.SelectedIndex = sets.FindStringExact(Path.GetFileName(sFile))
+                Assert.Equal("", UI.Find(Of Control)(form, "txtName").Text)
+                Assert.Equal("", UI.Find(Of Control)(form, "txtRowsNumber").Text)
+            End Using
+        Finally
+            File.Delete(sFile)
+        End Try
     End Sub
 
     <Theory>

@@ -65,6 +65,18 @@ Public Class ImportTests
     End Sub
 
     <Fact>
+    Public Sub AChosenDelimiterIsKeptWhenTheLineAlsoHoldsADetectedOne()
+        Dim sFile = TempFile("1,5;2" & vbCrLf & "3;4" & vbCrLf, ".txt")
+        Using ui As New UI
+            Dim view = ViewFile(ui, sFile, 2, "Regular", False, False, 0)
+            UI.ClickOn(UI.Find(Of RadioButton)(view, "RdoSemicolon"))
+            Assert.True(UI.Find(Of RadioButton)(view, "RdoSemicolon").Checked)
+            Assert.Equal("Row1,1,5,2;Row2,3,4", UI.Cells(UI.Table(UI.Find(Of DataGrid)(view, "PreViewDataGrid"))))
+        End Using
+        File.Delete(sFile)
+    End Sub
+
+    <Fact>
     Public Sub OtherAndGoRefillThePreviewWithTheTypedDelimiter()
         Dim sFile = TempFile("1|0" & vbCrLf & "0|1" & vbCrLf, ".txt")
         Using ui As New UI

@@ -26,16 +26,28 @@ Public Class InvalidTests
         Dim sFile = UI.TempPath(".txt")
         Using ui As New UI
             VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", "2"}), ({"b", "3", ""})})
-            ui.Answer(Sub(f)
-                          ui.ChooseFile(sFile, "Save")
-                          UI.Find(Of Button)(f, "cmdSaveToFile").PerformClick()
-                          UI.Find(Of Button)(f, "cmdCancel").PerformClick()
-                      End Sub)
-            ui.Main.mnuListInvalid.PerformClick()
+            SaveTheList(ui, sFile)
             Assert.Equal({"The list was saved."}, ui.Messages)
             Assert.EndsWith(vbCrLf & "Row" & vbTab & "Row name" & vbTab & "Column name" & vbTab & "Column" & vbTab & vbCrLf & "2" & vbTab & "b" & vbTab & "Col2" & vbTab & "2" & vbTab & vbCrLf, File.ReadAllText(sFile))
         End Using
         File.Delete(sFile)
+        ' A coded type lists each wrong code's value, as its grid shows it.
+        Using ui As New UI
+            VatTests.NewGrid(ui, "Octal", 2, {({"a", "17"}), ({"b", "5"})})
+            SaveTheList(ui, sFile)
+            Assert.Equal({"The list was saved."}, ui.Messages)
+            Assert.EndsWith(vbCrLf & "Row" & vbTab & "Row name" & vbTab & "Value" & vbTab & vbCrLf & "2" & vbTab & "b" & vbTab & "5" & vbTab & vbCrLf, File.ReadAllText(sFile))
+        End Using
+        File.Delete(sFile)
+    End Sub
+
+    Private Shared Sub SaveTheList(ui As UI, sFile As String)
+        ui.Answer(Sub(f)
+                      ui.ChooseFile(sFile, "Save")
+                      UI.Find(Of Button)(f, "cmdSaveToFile").PerformClick()
+                      UI.Find(Of Button)(f, "cmdCancel").PerformClick()
+                  End Sub)
+        ui.Main.mnuListInvalid.PerformClick()
     End Sub
 
     <Fact>

@@ -73,22 +73,26 @@ Public Class MenuTests
         Using ui As New UI
             VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", "2"})})
             ui.Answer(Sub(f)
-                          UI.Find(Of Control)(f, "txtFind").Text = "12"
+                          UI.Find(Of Control)(f, "txtFind").Text = "x"
                           UI.Find(Of Button)(f, "cmdOk").PerformClick()
                           UI.Find(Of Control)(f, "txtFind").Text = "3"
                           UI.Find(Of Control)(f, "txtReplace").Text = "12"
+                          UI.Find(Of Button)(f, "cmdOk").PerformClick()
+                          UI.Find(Of Control)(f, "txtReplace").Text = "y"
                           UI.Find(Of Button)(f, "cmdOk").PerformClick()
                           UI.Find(Of Control)(f, "txtReplace").Text = "5"
                           UI.Find(Of Button)(f, "cmdOk").PerformClick()
                       End Sub)
             ui.Press("OK")
             ui.Press("OK")
+            ui.Press("OK")
             ui.Press("Yes")
             ui.Main.mnuReplace.PerformClick()
             Assert.Equal("a,1,2", UI.Cells(Grid(ui)))
-            Assert.Equal(4, ui.Messages.Count)
-            Assert.EndsWith("12", ui.Messages(0))
+            Assert.Equal(5, ui.Messages.Count)
+            Assert.EndsWith("x", ui.Messages(0))
             Assert.EndsWith("12", ui.Messages(1))
+            Assert.EndsWith("y", ui.Messages(2))
             Assert.Equal("The value 3 was not found.", ui.Messages.Last)
         End Using
     End Sub
@@ -111,8 +115,9 @@ Public Class MenuTests
     Public Sub ExcelExportOpensTheGridsTableInExcel()
         Using ui As New UI
             VatTests.NewGrid(ui, "Regular", 2, {({"alpha", "1", "2"})})
+            File.Delete(Path.Combine(Path.GetTempPath, "1.xls"))
             ui.Main.mnuExcel.PerformClick()
-            Assert.Contains("alpha", File.ReadAllText("C:\1.xls"))
+            Assert.Contains("alpha", File.ReadAllText(Path.Combine(Path.GetTempPath, "1.xls")))
         End Using
     End Sub
 End Class

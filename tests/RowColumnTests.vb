@@ -82,7 +82,14 @@ Public Class RowColumnTests
         Using ui As New UI
             Dim entry = VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", "2"}), ({"b", "3", "4"})})
             ui.Answer(Sub(f)
-                          UI.Table(UI.Find(Of DataGrid)(f, "DataGrid1")).Rows(1)(1) = "beta"
+                          Dim names = UI.Find(Of DataGrid)(f, "DataGrid1")
+                          UI.Table(names).Rows(1)(1) = "beta"
+                          ' The Delete key on a selected row deletes nothing; Mono's grid refuses it by throwing.
+                          names.Select(0)
+                          Try
+                              GetType(DataGrid).GetMethod("ProcessGridKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(names, {New KeyEventArgs(Keys.Delete)})
+                          Catch ex As Reflection.TargetInvocationException
+                          End Try
                           UI.Find(Of Button)(f, "cmdOk").PerformClick()
                       End Sub)
             ui.Main.mnuRenameRows.PerformClick()
