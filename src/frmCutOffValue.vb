@@ -217,7 +217,7 @@ Public Class frmCutOffValue
     ''' gives 0.
     ''' </summary>
     Private Sub cmdOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOk.Click
-        Dim iInput As Integer
+        Dim iInput As Single
         Dim sMsg As String
         Dim fMinValue As Single
 
@@ -245,7 +245,7 @@ Public Class frmCutOffValue
             Exit Sub
         End If
 
-        mvarCutOffValue = CSng(txtToMin.Text)
+        mvarCutOffValue = Val(txtToMin.Text & "")
         mvarFromMaxValue = CSng(txtFromMax.Text)
         mvarReturnValue = "Ok"
 
@@ -281,5 +281,12 @@ Public Class frmCutOffValue
     End Sub
     Private Sub txtToMin_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtToMin.KeyPress
         TextBoxNumericOnly(txtToMin, e)
+    End Sub
+
+    ''' <summary>
+    ''' A changed cut-off empties txtFromMax, so Ok is refused until Apply checks it again.
+    ''' </summary>
+    Private Sub txtToMin_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtToMin.TextChanged
+        txtFromMax.Text = ""
     End Sub
 End Class

@@ -81,7 +81,7 @@ Public Class frmDataTransformation
             cmdConvert.Text = .getMessageDescription(XmlMessagesNode & "M301070", cmdConvert.Text)
             cmdResampling.Text = .getMessageDescription(XmlMessagesNode & "M301080", cmdResampling.Text)
             lblAllSystemFiles.Text = .getMessageDescription(XmlMessagesNode & "M301090", lblAllSystemFiles.Text)
-            lblBinaryFiles.Text = .getMessageDescription(XmlMessagesNode & "M301100", cmdResampling.Text)
+            lblBinaryFiles.Text = .getMessageDescription(XmlMessagesNode & "M301100", lblBinaryFiles.Text)
             GroupCutOffValue.Text = .getMessageDescription(XmlMessagesNode & "M301110", GroupCutOffValue.Text)
             GroupMin.Text = .getMessageDescription(XmlMessagesNode & "M301120", GroupMin.Text)
             lblFromMin.Text = .getMessageDescription(XmlMessagesNode & "M301130", lblFromMin.Text)
@@ -239,7 +239,7 @@ Public Class frmDataTransformation
         Dim xmlDoc As New Xml.XmlDocument()
         Dim xmlNode As Xml.XmlNode
         Dim sDataType As String
-        Dim bFlag As Boolean
+        Dim bFlag As Boolean = True
         With clsCommonFunction
             rowcount = .getRowsCount(sFullFileName)
             colcount = .getColomnsCount(sFullFileName)
@@ -298,7 +298,7 @@ Public Class frmDataTransformation
                             sMatrixValue = arrGrid(Row, col).Trim() & ""
                             If col > 0 Then
                                 sMatrixValue = GetDecodeValue(sMatrixValue) & ""
-                                If Not IsNumeric(sMatrixValue) Or sMatrixValue > 1 Then
+                                If Not IsNumeric(sMatrixValue) OrElse sMatrixValue > 1 Then
                                 End If
                             End If
 
@@ -311,6 +311,8 @@ Public Class frmDataTransformation
             Case Else
 
         End Select
+        ' Codes of different lengths were refused, so nothing is written to this file.
+        If Not bFlag Then Exit Sub
 
         ' For Resistance data, 0 and 1 are swapped after decoding and before the file is written.
         If oMessages.common.TypeOfData.Equals("Resistance") Then
@@ -877,7 +879,8 @@ Public Class frmDataTransformation
 
     ''' <summary>
     ''' Returns iMaxLength + 1 entries, with entry 0 as the blank row-name header. Names stored in
-    ''' the file are used only when their count is exactly iMaxLength + 1.
+    ''' the file are used only when their count is exactly iMaxLength + 1; otherwise they are Col1,
+    ''' Col2 and so on.
     ''' </summary>
     Private Function getColumnGridStructure(ByVal iMaxLength As Long, _
                                                     ByVal iColWidth As Integer, _
@@ -893,17 +896,16 @@ Public Class frmDataTransformation
         ReDim ColumnGrid.arrColumnName(iMaxLength)
         ReDim ColumnGrid.arrColWidth(iMaxLength)
 
+        For i = 0 To iMaxLength
+            ColumnGrid.arrColumnName(i) = sCol & i.ToString
+            ColumnGrid.arrColWidth(i) = iColWidth
+        Next
         Dim sReturn As String = clsCommonFunction.getColomnNameFromDeferentionalSet(sFullFileName)
         If Not sReturn.Equals("") Then
             arrColLocal = sReturn.Split(",")
             If arrColLocal.Length - 1 = iMaxLength Then
                 ColumnGrid.arrColumnName = arrColLocal
             End If
-        Else
-            For i = 0 To iMaxLength
-                ColumnGrid.arrColumnName(i) = sCol & i.ToString
-                ColumnGrid.arrColWidth(i) = iColWidth
-            Next
         End If
 
         ColumnGrid.arrColumnName(0) = " "
@@ -971,7 +973,7 @@ Public Class frmDataTransformation
         Dim xmlDoc As New Xml.XmlDocument()
         Dim xmlNode As Xml.XmlNode
         Dim sDataType As String
-        Dim bFlag As Boolean
+        Dim bFlag As Boolean = True
 
         With clsCommonFunction
             rowcount = .getRowsCount(sFullFileName)
@@ -1023,7 +1025,7 @@ Public Class frmDataTransformation
                             sMatrixValue = arrGrid(Row, col).Trim() & ""
                             If col > 0 Then
                                 sMatrixValue = GetDecodeValue(sMatrixValue) & ""
-                                If Not IsNumeric(sMatrixValue) Or sMatrixValue > 1 Then
+                                If Not IsNumeric(sMatrixValue) OrElse sMatrixValue > 1 Then
                                 End If
                             End If
 
@@ -1036,6 +1038,8 @@ Public Class frmDataTransformation
             Case Else
 
         End Select
+        ' Codes of different lengths were refused, so nothing is written to this file.
+        If Not bFlag Then Exit Sub
 
         If oMessages.common.TypeOfData.Equals("Resistance") Then
             ZeroOneTranformation()
@@ -1520,6 +1524,8 @@ Public Class frmDataTransformation
             If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then
                 sPathSelected = FolderBrowserDialog1.SelectedPath
             End If
+            ' A cancelled dialog keeps the folder, its lists and the cut-offs.
+            If sPathSelected = "" Then Exit Sub
             If Not sPathSelected = "" Then
                 txtVatPathFile.Text = sPathSelected
             End If

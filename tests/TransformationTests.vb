@@ -54,6 +54,12 @@ Public Class TransformationTests
             Assert.Equal("a.vat|b.vat", Items(UI.Find(Of ListBox)(form, "lstFiles")))
             Assert.Equal(mFolder & Path.DirectorySeparatorChar, New Common.Config.clsConfig("").FilePathDataTransformation)
             Assert.Same(ui.Main.StatusBar1, form.psbp)
+            ' A cancelled folder dialog keeps the folder and its list. Mono keeps a dialog's window, so a new dialog is shown.
+            form.FolderBrowserDialog1 = New FolderBrowserDialog
+            ui.Answer(Sub(f) UI.Click(f, "Cancel"))
+            UI.Find(Of Button)(form, "cmdPath").PerformClick()
+            Assert.Equal("a.vat|b.vat", Items(UI.Find(Of ListBox)(form, "lstFiles")))
+            Assert.Equal(mFolder & Path.DirectorySeparatorChar, New Common.Config.clsConfig("").FilePathDataTransformation)
             form.Close()
             ui.Main.mnuDataTransformation.PerformClick()
             form = ui.Child(Of DataEntry.frmDataTransformation)()
@@ -84,6 +90,9 @@ Public Class TransformationTests
                           UI.Find(Of Control)(f, "txtToMin").Text = "12"
                           UI.Find(Of Button)(f, "cmdApplay").PerformClick()
                           UI.Find(Of Control)(f, "txtToMin").Text = "4"
+                          UI.Find(Of Button)(f, "cmdApplay").PerformClick()
+                          ' A cut-off changed after Apply, here pasted with a trailing letter, is applied again before Ok.
+                          UI.Find(Of Control)(f, "txtToMin").Text = "4x"
                           UI.Find(Of Button)(f, "cmdOk").PerformClick()
                           UI.Find(Of Button)(f, "cmdApplay").PerformClick()
                           Assert.Equal("4.001", UI.Find(Of Control)(f, "txtFromMax").Text)
@@ -125,6 +134,65 @@ Public Class TransformationTests
             Assert.Equal("r1,0,1", Node("r.vat", "DATA/DATADECODE"))
             Assert.Equal("t1,1,0;t2,0,1", Node("t.vat", "DATA/DATADECODE"))
             Assert.Equal("", Node("t.vat", "DATA/DECODEPARAMETRS/DECODEPARAMETR/CUTOFFVALUE"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AFractionalCutOffAndMaxAreTakenAndACellOutsideBothRangesIsKept()
+        Dim sFile = Path.Combine(mFolder, "f.vat")
+        SaveVat(sFile, "Regular", 2, "r1,1,4")
+        With New Common.clsCommonFunction
+            .setXmlNode("DATA/DATAENTRY", vbCrLf & "r1,,0.4" & vbCrLf, sFile)
+            .setXmlNode("DATA/PARAMETRS/MINVALUE", "0.1", sFile)
+            .setXmlNode("DATA/PARAMETRS/MAXVALUE", "0.4", sFile)
+        End With
+        Using ui As New UI
+            Dim form = Open(ui)
+            UI.Find(Of ListBox)(form, "lstFiles").SelectedIndex = 0
+            ui.Answer(Sub(f)
+                          UI.Find(Of Control)(f, "txtToMin").Text = "0.3"
+                          UI.Find(Of Button)(f, "cmdApplay").PerformClick()
+                          UI.Find(Of Button)(f, "cmdOk").PerformClick()
+                          If f.Visible Then UI.Find(Of Button)(f, "cmdCancel").PerformClick()
+                      End Sub)
+            UI.Find(Of Button)(form, "btnToRun").PerformClick()
+            Assert.Empty(ui.Messages)
+            Assert.Equal("0.3", Node("f.vat", "DATA/DECODEPARAMETRS/DECODEPARAMETR/CUTOFFVALUE"))
+            Assert.Equal("r1,,1", Node("f.vat", "DATA/DATADECODE"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CodesOfDifferentLengthsAreRefusedAndNothingIsWrittenForThem()
+        SaveVat(Path.Combine(mFolder, "a.vat"), "Octal", 2, "a1,17")
+        SaveVat(Path.Combine(mFolder, "b.vat"), "Octal", 2, "b1,17;b2,05")
+        Call New Common.clsCommonFunction().setXmlNode("DATA/DATAENTRY", vbCrLf & "b1,17" & vbCrLf & "b2,5" & vbCrLf, Path.Combine(mFolder, "b.vat"))
+        Using ui As New UI
+            Dim form = Open(ui)
+            UI.Find(Of Button)(form, "btnToRunAll").PerformClick()
+            Assert.Equal({" There are codes with different length "}, ui.Messages)
+            Assert.Equal("a1,1,0,0,1,1,1", Node("a.vat", "DATA/DATADECODE"))
+            Assert.Equal("", Node("b.vat", "DATA/DATADECODE"))
+            UI.Find(Of Button)(form, "cmdConvert").PerformClick()
+            Assert.Equal("", Node("b.vat", "DATA/DATADECODE"))
+            Assert.Equal("", Node("b.vat", "DATA/CONVERT"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheDecodedGridShowsTheColumnNamesOfTheFilesSet()
+        Dim sFile = Path.Combine(mFolder, "n.vat")
+        SaveVat(sFile, "Octal", 2, "p1,17")
+        Dim sSet = Path.Combine(mFolder, "set.xml")
+        File.WriteAllText(sSet, "<PARAMETERS><COLUMNS>" & String.Concat(Enumerable.Range(1, 6).Select(Function(i) "<COLUMN><NAME>Lr" & i & "</NAME></COLUMN>")) & "</COLUMNS></PARAMETERS>")
+        Call New Common.clsCommonFunction().setXmlNode("DATA/PARAMETRS/DIFFERENTIALSETFILEPATH", sSet, sFile)
+        Using ui As New UI
+            Dim form = Open(ui)
+            UI.Find(Of Button)(form, "btnToRunAll").PerformClick()
+            UI.Find(Of Button)(form, "cmdConvert").PerformClick()
+            Dim column = UI.Find(Of DataGrid)(form, "DataGrid2").TableStyles(0).GridColumnStyles(6)
+            Assert.Equal("Lr6", column.HeaderText)
+            Assert.Equal(50, column.Width)
         End Using
     End Sub
 
