@@ -559,7 +559,7 @@ Partial Public Class frmDataEntry
         ' empty string, which callers must treat as cancel.
         If sOldFileNameXml.Length > 0 Then
 
-            sMsg = sOldFileNameXml & " already exists.Do you want to replace it ?"
+            sMsg = " already exists.Do you want to replace it ?"
             sMsg = sOldFileNameXml & oMessages.getMessageDescription("MESSAGES/FORMSMESSAGES/DATAENTRY/M200405", sMsg)
 
             nCmd = MsgBox(sMsg, MsgBoxStyle.Question + MsgBoxStyle.YesNo, sTitleToMesegeBox)

@@ -319,7 +319,11 @@ Partial Public Class frmDataEntry
 
                                         ' For octal, reverse octal and hexadecimal, iMaxDecimal
                                         ' ends as the length of the longest value text in column
-                                        ' 1.
+                                        ' 1; for binary decimal, as the bit count of the largest
+                                        ' value.
+                                        If mvarWizardClass.DataType = clsWizard.cTxtBinaryDeciman AndAlso Val(arrGrid(i, 1) & "") > 0 Then
+                                            iMaxDecimal = Math.Max(iMaxDecimal, Convert.ToString(CLng(Val(arrGrid(i, 1))), 2).Length)
+                                        End If
                                         If mvarWizardClass.DataType = clsWizard.cTxtOctal Or _
                                         mvarWizardClass.DataType = clsWizard.cTxtReverseOctal Or mvarWizardClass.DataType = clsWizard.cTxtHexadecimal Then
                                             If Not arrGrid(i, 1) Is Nothing Then
@@ -575,19 +579,19 @@ Partial Public Class frmDataEntry
                 ' All column captions are written, including the first. The loader replaces that
                 ' first name with a space.
                 For iCol = 0 To iNumberColumns
-                    .Append(ds.Table.Columns(iCol).ToString)
+                    .Append(Security.SecurityElement.Escape(ds.Table.Columns(iCol).ToString))
                     If iCol < iNumberColumns Then .Append(",")
 
                 Next
                 .Append("</COLOMNNAME>").Append(vbCrLf)
 
                 .Append("<DATAENTRY>").Append(vbCrLf)
-                .Append(sStrBuilInner.ToString)
+                .Append(Security.SecurityElement.Escape(sStrBuilInner.ToString))
                 .Append("</DATAENTRY>").Append(vbCrLf)
                 .Append("<DATADECODE></DATADECODE>").Append(vbCrLf)
                 .Append("<CONVERT></CONVERT>").Append(vbCrLf)
                 .Append("<COMMENT>").Append(vbCrLf)
-                .Append(txtComment.Text.Trim)
+                .Append(Security.SecurityElement.Escape(txtComment.Text.Trim))
                 .Append("</COMMENT>").Append(vbCrLf)
                 .Append("<MATRIX></MATRIX>").Append(vbCrLf)
                 .Append("</DATA>")

@@ -43,7 +43,7 @@ Partial Public Class frmDataEntry
                     .Alignment = System.Windows.Forms.HorizontalAlignment.Left
                     .HeaderText = name
                     .MappingName = name
-                    .Width = 100
+                    .Width = width
                     .NullText = ""
                 End With
                 tableStyle.GridColumnStyles.Add(binaryCol)
@@ -56,7 +56,7 @@ Partial Public Class frmDataEntry
                     .Alignment = System.Windows.Forms.HorizontalAlignment.Left
                     .HeaderText = name
                     .MappingName = name
-                    .Width = 100
+                    .Width = width
                     .NullText = ""
                 End With
                 tableStyle.GridColumnStyles.Add(regularCol)
@@ -171,11 +171,14 @@ Partial Public Class frmDataEntry
             If Not arr Is Nothing Then
                 If mvarWizardClass.FirstColumnAsRowName Then
                     ' A blank line keeps the default name "RowN" and an empty value.
-                    If Not arr(j).trim.Equals("") Then
+                    If Not arr(j).trim.Equals("") AndAlso arr(j).IndexOf(mvarWizardClass.ColumnDelimiter) >= 0 Then
                         ' The line is split at the first delimiter only. With "," as the
                         ' delimiter, "A,1,0" gives the name "A" and the value "1,0".
                         s(0) = arr(j).Substring(0, arr(j).IndexOf(mvarWizardClass.ColumnDelimiter))
                         s(1) = arr(j).Substring(arr(j).IndexOf(mvarWizardClass.ColumnDelimiter) + 1)
+                    ElseIf Not arr(j).Trim.Equals("") Then
+                        ' A line without the delimiter is a name with no value.
+                        s(0) = arr(j)
                     End If
                 Else
                     s(1) = arr(j)
@@ -282,9 +285,12 @@ Partial Public Class frmDataEntry
             s(0) = "Row" + CStr(j + 1)
             If Not arr Is Nothing Then
                 If mvarWizardClass.FirstColumnAsRowName Then
-                    If Not arr(j).trim.Equals("") Then
+                    If Not arr(j).trim.Equals("") AndAlso arr(j).IndexOf(mvarWizardClass.ColumnDelimiter) >= 0 Then
                         s(0) = arr(j).Substring(0, arr(j).IndexOf(mvarWizardClass.ColumnDelimiter))
                         s(1) = arr(j).Substring(arr(j).IndexOf(mvarWizardClass.ColumnDelimiter) + 1)
+                    ElseIf Not arr(j).Trim.Equals("") Then
+                        ' A line without the delimiter is a name with no value.
+                        s(0) = arr(j)
                     End If
                 Else
                     s(1) = arr(j)
@@ -358,9 +364,12 @@ Partial Public Class frmDataEntry
             s(0) = "Row" + CStr(j + 1)
             If Not arr Is Nothing Then
                 If mvarWizardClass.FirstColumnAsRowName Then
-                    If Not arr(j).trim.Equals("") Then
+                    If Not arr(j).trim.Equals("") AndAlso arr(j).IndexOf(mvarWizardClass.ColumnDelimiter) >= 0 Then
                         s(0) = arr(j).Substring(0, arr(j).IndexOf(mvarWizardClass.ColumnDelimiter))
                         s(1) = arr(j).Substring(arr(j).IndexOf(mvarWizardClass.ColumnDelimiter) + 1)
+                    ElseIf Not arr(j).Trim.Equals("") Then
+                        ' A line without the delimiter is a name with no value.
+                        s(0) = arr(j)
                     End If
                 Else
                     s(1) = arr(j)
@@ -437,9 +446,12 @@ Partial Public Class frmDataEntry
             If Not arr Is Nothing Then
                 If mvarWizardClass.FirstColumnAsRowName Then
 
-                    If Not arr(j).trim.Equals("") Then
+                    If Not arr(j).trim.Equals("") AndAlso arr(j).IndexOf(mvarWizardClass.ColumnDelimiter) >= 0 Then
                         s(0) = arr(j).Substring(0, arr(j).IndexOf(mvarWizardClass.ColumnDelimiter))
                         s(1) = arr(j).Substring(arr(j).IndexOf(mvarWizardClass.ColumnDelimiter) + 1)
+                    ElseIf Not arr(j).Trim.Equals("") Then
+                        ' A line without the delimiter is a name with no value.
+                        s(0) = arr(j)
                     End If
                 Else
                     s(1) = arr(j)

@@ -81,9 +81,9 @@ Partial Public Class frmDataEntry
 		'Copy detas to the new array
 		NewCol = 0
 		For Each myRow As DataRow In dvDefault.Table.Rows
-			' Each row is kept as comma-joined text and split back on commas when the grid is
-			' rebuilt.
-			myData(NewCol) = Join(myRow.ItemArray, ",")
+			' Each row is kept as tab-joined text and split back on tabs when the grid is
+			' rebuilt, so a comma inside a value stays in its cell.
+			myData(NewCol) = Join(myRow.ItemArray, vbTab)
 			NewCol = NewCol + 1
 		Next
 
@@ -119,7 +119,7 @@ Partial Public Class frmDataEntry
 
 			For MyRowNo = 0 To myData.Length - 1
 				ReDim MyArr(myStrArray.Length - 1)
-				myRowData = myData(MyRowNo).Split(CChar(","))
+				myRowData = myData(MyRowNo).Split(CChar(vbTab))
 
 				NewCol = 0
 				For iCol = 0 To myRowData.Length - 1
@@ -219,7 +219,7 @@ Partial Public Class frmDataEntry
 		'Copy detas to the new array
 		MyRowNo = 0
 		For Each myRow As DataRow In dvDefault.Table.Rows
-			myData(MyRowNo) = Join(myRow.ItemArray, ",")
+			myData(MyRowNo) = Join(myRow.ItemArray, vbTab)
 			MyRowNo = MyRowNo + 1
 		Next
 
@@ -251,7 +251,7 @@ Partial Public Class frmDataEntry
 
 			For MyRowNo = 0 To myData.Length - 1
 				ReDim MyArr(myColHead.Length - 1)
-				myStrArray = myData(MyRowNo).Split(CChar(","))
+				myStrArray = myData(MyRowNo).Split(CChar(vbTab))
 				' Each row has one value fewer than the columns, so DataTable leaves the new last
 				' column at its default.
 				tmpDataTable.Rows.Add(myStrArray)
@@ -344,7 +344,7 @@ Partial Public Class frmDataEntry
 		'Copy detas to the new array
 		MyRowNo = 0
 		For Each myRow As DataRow In dvDefault.Table.Rows
-			myData(MyRowNo) = Join(myRow.ItemArray, ",")
+			myData(MyRowNo) = Join(myRow.ItemArray, vbTab)
 			MyRowNo = MyRowNo + 1
 		Next
 
@@ -382,7 +382,7 @@ Partial Public Class frmDataEntry
 				' Holds one value fewer than the old columns. Four columns with column 2 deleted
 				' give a three-value row.
 				ReDim MyArr(myColHead.Length - 2)
-				myStrArray = myData(MyRowNo).Split(CChar(","))
+				myStrArray = myData(MyRowNo).Split(CChar(vbTab))
 				wMydata = 0
 				For MyColomnNo = 0 To myColHead.Length - 1
 					If Not myColHead(MyColomnNo) Is Nothing Then
@@ -536,9 +536,8 @@ Partial Public Class frmDataEntry
 					Exit For
 				End If
 			Next
-			' ColFilePath is cleared for every non-empty name, even one just rejected as a
-			' duplicate.
-			If mvarWizardClass.ColFilePath.Trim.Length > 0 Then
+			' ColFilePath is cleared for every accepted name; a duplicate keeps it.
+			If mvarWizardClass.ColFilePath.Trim.Length > 0 And Not sNewColName.Equals("Cancel") Then
 				mvarWizardClass.ColFilePath = ""
 			End If
 		End If
@@ -671,9 +670,9 @@ Partial Public Class frmDataEntry
 			For Each myRow As DataRow In dvDefault.Table.Rows
 				sTmp = New Text.StringBuilder()
 				For MyColomnNo = 0 To myRow.ItemArray.length - 1
-					sTmp.Append(myRow(MyColomnNo)).Append(",")
+					sTmp.Append(myRow(MyColomnNo)).Append(vbTab)
 				Next
-				' Drops the trailing comma. "a,", "b,", "c," become "a,b,c".
+				' Drops the trailing tab, so the cells a, b, c become "a<tab>b<tab>c".
 				myData(MyRowNo) = sTmp.ToString.Substring(0, sTmp.Length - 1)
 				MyRowNo = MyRowNo + 1
 			Next
@@ -699,7 +698,7 @@ Partial Public Class frmDataEntry
 				' Each old row's first field, its row name, becomes a column header.
 				For MyRowNo = 0 To myData.Length - 1
 
-					sColHeader = CStr(myData(MyRowNo).Split(CChar(",")).GetValue(0))
+					sColHeader = CStr(myData(MyRowNo).Split(CChar(vbTab)).GetValue(0))
 					setColomnsToGridTextBoxRegular(sColHeader, 100, tmpDataTable, myDataGridTableStyle)
 				Next
 
@@ -716,7 +715,7 @@ Partial Public Class frmDataEntry
 					MyRowArr(0) = myColHead(MyColomnNo)
 					For MyRowNo = 0 To myData.Length - 1
 
-						MyArr = myData(MyRowNo).Split(CChar(","))
+						MyArr = myData(MyRowNo).Split(CChar(vbTab))
 						' Field MyColomnNo of old row MyRowNo moves to position MyRowNo + 1 of the
 						' new row.
 						MyRowArr(MyRowNo + 1) = MyArr(MyColomnNo)

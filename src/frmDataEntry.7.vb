@@ -88,9 +88,9 @@ Partial Public Class frmDataEntry
 
         i = 0
         For Each myRow As DataRow In tblDataView.Table.Rows
-            ' Each row is carried into the new table as one comma-joined string and split back in
-            ' column order.
-            myRowData(i) = Join(myRow.ItemArray, ",")
+            ' Each row is carried into the new table as one tab-joined string and split back in
+            ' column order, so a comma inside a value stays in its cell.
+            myRowData(i) = Join(myRow.ItemArray, vbTab)
             i = i + 1
         Next
 
@@ -121,7 +121,7 @@ Partial Public Class frmDataEntry
                 If Not myRowData Is Nothing Then
                     For i = 0 To myRowData.Length - 1
                         ReDim stxt(Me.arrColumn.Length - 1)
-                        dt.Rows.Add(myRowData(i).Split(CType(",", Char)))
+                        dt.Rows.Add(myRowData(i).Split(CType(vbTab, Char)))
                     Next i
 
                 End If
@@ -443,8 +443,9 @@ Partial Public Class frmDataEntry
 
     ''' <summary>
     ''' Range check for the cell the user has just left, run from CurrentCellChanged before RowNo
-    ''' and ColNo move on. Only regular data (type 1) is checked. Any exception, including a value
-    ''' CSng cannot convert, is swallowed and RowNo and ColNo keep their earlier values.
+    ''' and ColNo move on. Only regular data (type 1) is checked, and text that is not a number is
+    ''' refused as out of range. Any exception is swallowed and RowNo and ColNo keep their earlier
+    ''' values.
     ''' </summary>
     Private Sub ValidateValueFromGrid()
         Try
@@ -463,7 +464,7 @@ Partial Public Class frmDataEntry
                 ' Column 0 holds row names and empty cells are allowed. Bounds are inclusive, so
                 ' with MinValue 0 and MaxValue 9, "9" passes and "10" is rejected.
                 If Me.ColNo > 0 And (Not xItem.Equals("")) Then
-                    If Not ((CSng(xItem) >= Me.mvarWizardClass.MinValue) And (CSng(xItem) <= Me.mvarWizardClass.MaxValue)) Then
+                    If Not (IsNumeric(xItem) AndAlso (CSng(xItem) >= Me.mvarWizardClass.MinValue) AndAlso (CSng(xItem) <= Me.mvarWizardClass.MaxValue)) Then
                         'return cursor to point of invalid 
                         .CurrentCell = New DataGridCell(Me.RowNo, Me.ColNo)
                         xmsg = mvarWizardClass.Msg

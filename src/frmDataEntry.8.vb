@@ -50,7 +50,7 @@ Partial Public Class frmDataEntry
             sb = New Text.StringBuilder
             For ii As Integer = 0 To row.ItemArray.Length - 1
                 strTmp = row.ItemArray(ii).ToString.Trim
-                sb.Append(strTmp).Append(",")
+                sb.Append(strTmp).Append(vbTab)
 
                 ' A column is listed only once, however many of its cells are empty; clearing its
                 ' caption at 76 also marks it as dropped when the table is rebuilt below.
@@ -65,7 +65,7 @@ Partial Public Class frmDataEntry
                 End If
 
             Next
-            ' Drop the trailing comma added after the last cell.
+            ' Drop the trailing tab added after the last cell.
             rowValue(m) = sb.ToString.Substring(0, sb.ToString.Length - 1)
             m += 1
         Next
@@ -107,9 +107,9 @@ Partial Public Class frmDataEntry
                             ' equals the columns kept. For example, 6 columns with 2 listed gives
                             ' 4 cells per rebuilt row.
                             ReDim srt(icol.Length - MissingData.Length - 1)
-                            ' Row text is rebuilt from the comma-joined string made at 80, so
+                            ' Row text is rebuilt from the tab-joined string made at 80, so
                             ' split positions line up with the original column indexes in icol.
-                            itcol = rowValue(im).Split(CChar(","))
+                            itcol = rowValue(im).Split(CChar(vbTab))
                             n = 0
                             For i As Integer = 0 To icol.Length - 1
                                 If icol(i) IsNot Nothing Then
@@ -457,7 +457,7 @@ Partial Public Class frmDataEntry
             End Select
             xdRtd &= CType(sender, DataGridTextBox).AccessibilityObject.Value & e.KeyChar
             If ML = 0 Then
-                If CType(xdRtd, Long) > Long.MaxValue Then
+                If Not Long.TryParse(xdRtd, Nothing) Then
                     sMessage = oMessages.getMessageDescription("MESSAGES/FORMSMESSAGES/DATAENTRY/M200500", " Value of binary-decimal code should not exceed maximum ")
                     MsgBox(sMessage + xdRtd + " !", _
                          MsgBoxStyle.Critical, mvarWizardClass.MsgTitle)
@@ -466,9 +466,9 @@ Partial Public Class frmDataEntry
             Else
                 ' NumericVectorLength sets the upper bound 2^ML - 1. For example, ML = 8 allows at
                 ' most 255.
-                If CType(xdRtd, Long) > (2 ^ ML) - 1 Then
+                If Val(xdRtd) > (2 ^ ML) - 1 Then
                     sMessage = oMessages.getMessageDescription("MESSAGES/FORMSMESSAGES/DATAENTRY/M200510", " Value of binary-decimal code should not exceed maximum ")
-                    MsgBox("Value of binary-decimal code should not exceed maximum " & CType(2 ^ ML - 1, String) + " !", _
+                    MsgBox(sMessage & CType(2 ^ ML - 1, String) + " !", _
                          MsgBoxStyle.Critical, mvarWizardClass.MsgTitle)
                     e.Handled = True
                 End If

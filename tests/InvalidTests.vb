@@ -53,10 +53,10 @@ Public Class InvalidTests
     <Fact>
     Public Sub ColumnsWithMissingDataAreDeletedOnOk()
         Using ui As New UI
-            Dim entry = VatTests.NewGrid(ui, "Regular", 3, {({"a", "1", "", "3"}), ({"b", "4", "5", "6"}), ({"c", "", "8", "9"})})
+            Dim entry = VatTests.NewGrid(ui, "Regular", 3, {({"a, north", "1", "", "3"}), ({"b", "4", "5", "6"}), ({"c", "", "8", "9"})})
             AnswerOk(ui)
             ui.Main.mnuDelMissingCols.PerformClick()
-            Assert.Equal("a,3;b,6;c,9", Grid(entry))
+            Assert.Equal("a, north,3;b,6;c,9", Grid(entry))
             Assert.Equal("1", entry.txtCols.Text)
             ui.Main.mnuDelMissingRows.PerformClick()
             Assert.Equal({"No row has missing data."}, ui.Messages)

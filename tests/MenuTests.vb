@@ -29,8 +29,9 @@ Public Class MenuTests
     <Fact>
     Public Sub TranspositionSwapsRowsAndColumns()
         Using ui As New UI
-            VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", "2"}), ({"b", "3", "4"})})
+            VatTests.NewGrid(ui, "Regular", 2, {({"a, north", "1", "2"}), ({"b", "3", "4"})})
             ui.Main.mnuTransposition.PerformClick()
+            Assert.Equal({" ", "a, north", "b"}, Grid(ui).Columns.Cast(Of DataColumn).Select(Function(c) c.Caption))
             Assert.Equal("Col1,1,3;Col2,2,4", UI.Cells(Grid(ui)))
         End Using
     End Sub
@@ -164,6 +165,11 @@ Public Class CellEditingTests
             UI.Table(entry.DataEntryDataGrid).Rows(0)(1) = "15"
             entry.DataEntryDataGrid.CurrentCell = New DataGridCell(0, 2)
             Assert.EndsWith(" 15 ", ui.Messages.Single)
+            ' Text that is not a number, as pasted, is refused the same way.
+            UI.Table(entry.DataEntryDataGrid).Rows(0)(1) = "1-2"
+            entry.DataEntryDataGrid.CurrentCell = New DataGridCell(0, 1)
+            entry.DataEntryDataGrid.CurrentCell = New DataGridCell(0, 2)
+            Assert.EndsWith(" 1-2 ", ui.Messages.Last)
         End Using
     End Sub
 End Class

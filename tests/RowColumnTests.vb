@@ -43,7 +43,7 @@ Public Class RowColumnTests
     <Fact>
     Public Sub ColumnsAreAddedInsertedAndDeleted()
         Using ui As New UI
-            Dim entry = VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", "2"})})
+            Dim entry = VatTests.NewGrid(ui, "Regular", 2, {({"a, north", "1", "2"})})
             entry.DataEntryDataGrid.CurrentCell = New DataGridCell(0, 2)
             GiveName(ui, "X")
             ui.Main.mnuInsertCol.PerformClick()
@@ -51,13 +51,13 @@ Public Class RowColumnTests
             ui.Main.mnuAddCol.PerformClick()
             Dim table = UI.Table(entry.DataEntryDataGrid)
             Assert.Equal(" ,Col1,X,Col2,Y", Captions(table))
-            Assert.Equal("a,1,,2,", UI.Cells(table))
+            Assert.Equal("a, north,1,,2,", UI.Cells(table))
             entry.DataEntryDataGrid.CurrentCell = New DataGridCell(0, 1)
             ui.Press("Yes")
             ui.Main.mnuDelCol.PerformClick()
             table = UI.Table(entry.DataEntryDataGrid)
             Assert.Equal(" ,X,Col2,Y", Captions(table))
-            Assert.Equal("a,,2,", UI.Cells(table))
+            Assert.Equal("a, north,,2,", UI.Cells(table))
             Assert.Equal("3", entry.txtCols.Text)
         End Using
     End Sub
@@ -80,7 +80,7 @@ Public Class RowColumnTests
     <Fact>
     Public Sub RowsAndColumnsAreRenamedInTheirDialog()
         Using ui As New UI
-            Dim entry = VatTests.NewGrid(ui, "Regular", 2, {({"a", "1", "2"}), ({"b", "3", "4"})})
+            Dim entry = VatTests.NewGrid(ui, "Regular", 2, {({"a, north", "1", "2"}), ({"b", "3", "4"})})
             ui.Answer(Sub(f)
                           Dim names = UI.Find(Of DataGrid)(f, "DataGrid1")
                           UI.Table(names).Rows(1)(1) = "beta"
@@ -101,7 +101,7 @@ Public Class RowColumnTests
             ui.Main.mnuRenameCols.PerformClick()
             Dim table = UI.Table(entry.DataEntryDataGrid)
             Assert.Equal(" ,height,Col2", Captions(table))
-            Assert.Equal("a,1,6;beta,3,4", UI.Cells(table))
+            Assert.Equal("a, north,1,6;beta,3,4", UI.Cells(table))
         End Using
     End Sub
 

@@ -22,7 +22,7 @@ Public Class VatTests
     End Function
 
     <Theory>
-    <InlineData("Regular", 3, "a,1,2,3;b,4,5,9", 1)>
+    <InlineData("Regular", 3, "a&b,1,2,3;<b>,4,5,9", 1)>
     <InlineData("Binary", 2, "a,1,0;b,0,1", 2)>
     <InlineData("Octal", 2, "a,17;b,05", 3)>
     <InlineData("Hexadecimal", 2, "a,1F;b,A0", 4)>
@@ -31,24 +31,58 @@ Public Class VatTests
         Using ui As New UI
             Dim rows = sCells.Split(";"c).Select(Function(r) r.Split(","c)).ToArray
             Dim entry = NewGrid(ui, sType, iCols, rows)
-            entry.txtComment.Text = "field trial"
+            entry.txtComment.Text = "field trial & <co>"
             Dim bSaved = entry.SaveToFileVAT(sFile, 0)
             Assert.Equal({" File saved. "}, ui.Messages)
             Assert.True(bSaved)
             entry.Close()
 
-            ui.Main.mnuNew.PerformClick()
-            ui.Child(Of DataEntry.frmWizard)().cmdExist.PerformClick()
-            Dim import = ui.Child(Of DataEntry.frmWizardImportFile)()
-            UI.Find(Of ComboBox)(import, "cboDataSource").SelectedIndex = 1
-            UI.Find(Of Control)(import, "txtFileName").Text = sFile
-            UI.Find(Of Button)(import, "cmdNext").PerformClick()
-            Dim reopened = ui.Child(Of DataEntry.frmDataEntry)()
+            Dim reopened = Reopen(ui, sFile)
             Assert.Equal({" File saved. "}, ui.Messages)
             Assert.Equal(iType, reopened.WizardClass.DataType)
             Assert.Equal(sCells, UI.Cells(UI.Table(reopened.DataEntryDataGrid)))
-            Assert.Equal("field trial", reopened.txtComment.Text)
+            Assert.Equal("field trial & <co>", reopened.txtComment.Text)
             Assert.Equal(sFile, reopened.lblFile.Text)
+        End Using
+        File.Delete(sFile)
+    End Sub
+
+    ''' <summary>File › New › open a data file, as a user reopens a saved file.</summary>
+    Private Shared Function Reopen(ui As UI, sFile As String) As DataEntry.frmDataEntry
+        ui.Main.mnuNew.PerformClick()
+        ui.Child(Of DataEntry.frmWizard)().cmdExist.PerformClick()
+        Dim import = ui.Child(Of DataEntry.frmWizardImportFile)()
+        UI.Find(Of ComboBox)(import, "cboDataSource").SelectedIndex = 1
+        UI.Find(Of Control)(import, "txtFileName").Text = sFile
+        UI.Find(Of Button)(import, "cmdNext").PerformClick()
+        Return ui.Child(Of DataEntry.frmDataEntry)()
+    End Function
+
+    <Fact>
+    Public Sub AReopenedBinaryDecimalFileBoundsItsValuesByTheBitsOfTheLargest()
+        Dim sFile = UI.TempPath(".vat")
+        Using ui As New UI
+            NewGrid(ui, "Binarydecimal", 2, {({"a", "3"}), ({"b", "1"})}).SaveToFileVAT(sFile, 0)
+            Dim reopened = Reopen(ui, sFile)
+            Dim oBox = CType(reopened.DataEntryDataGrid.TableStyles(0).GridColumnStyles(1), DataGridTextBoxColumn).TextBox
+            Assert.False(UI.PressKey(oBox, "3"c))
+            Assert.True(UI.PressKey(oBox, "4"c))
+            Assert.EndsWith(" 3 !", ui.Messages.Last)
+        End Using
+        File.Delete(sFile)
+    End Sub
+
+    <Theory>
+    <InlineData("Octal", "17")>
+    <InlineData("ReverseOctal", "41")>
+    <InlineData("Hexadecimal", "1F")>
+    <InlineData("Binarydecimal", "13")>
+    Public Sub ALineWithoutTheDelimiterOpensAsANameWithNoCode(sType As String, sCode As String)
+        Dim sFile = UI.TempPath(".vat")
+        Using ui As New UI
+            NewGrid(ui, sType, 2, {({"a", sCode}), ({"b", sCode})}).SaveToFileVAT(sFile, 0)
+            Call New Common.clsCommonFunction().setXmlNode("DATA/DATAENTRY", vbCrLf & "a," & sCode & vbCrLf & "b" & vbCrLf, sFile)
+            Assert.Equal("a," & sCode & ";b,", UI.Cells(UI.Table(Reopen(ui, sFile).DataEntryDataGrid)))
         End Using
         File.Delete(sFile)
     End Sub
