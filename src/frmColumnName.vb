@@ -121,10 +121,9 @@ Public Class frmColumnName
 
                 Dim dvwToCol As New DataView(dtsToGrid)
 
-                ' Blocking new and deleted rows keeps the row count equal to the number of array
-                ' slots that cmdOk_Click writes back.
+                ' Blocking new rows keeps the row count equal to the number of array slots that
+                ' cmdOk_Click writes back.
                 dvwToCol.AllowNew = False
-                dvwToCol.AllowDelete = False
                 .DataSource = dvwToCol
 
             End With
@@ -177,12 +176,11 @@ Public Class frmColumnName
             iRowsArray = 0
         End If
 
-        ' Walks the underlying table in insertion order, which matches the load order, so each
-        ' edited name goes back to the index it came from. The late-bound DataSource.Table needs
-        ' Option Strict off in this file.
+        ' Each edited name goes back to the index its number shows (the index for "Col", index + 1
+        ' for "Row"), so a row deleted from the view leaves its name as it was. The late-bound
+        ' DataSource.Table needs Option Strict off in this file.
         For Each rowData In DataGrid1.DataSource.Table.Rows
-            mvarBaseArray(iRowsArray) = CStr(rowData(1))
-            iRowsArray = iRowsArray + 1
+            mvarBaseArray(CInt(rowData(0)) + iRowsArray - 1) = CStr(rowData(1))
         Next
 
         mvarsCancel = "Ok"

@@ -84,12 +84,9 @@ Public Class RowColumnTests
             ui.Answer(Sub(f)
                           Dim names = UI.Find(Of DataGrid)(f, "DataGrid1")
                           UI.Table(names).Rows(1)(1) = "beta"
-                          ' The Delete key on a selected row deletes nothing; Mono's grid refuses it by throwing.
+                          ' A row deleted with the Delete key keeps its name.
                           names.Select(0)
-                          Try
-                              GetType(DataGrid).GetMethod("ProcessGridKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(names, {New KeyEventArgs(Keys.Delete)})
-                          Catch ex As Reflection.TargetInvocationException
-                          End Try
+                          GetType(DataGrid).GetMethod("ProcessGridKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(names, {New KeyEventArgs(Keys.Delete)})
                           UI.Find(Of Button)(f, "cmdOk").PerformClick()
                       End Sub)
             ui.Main.mnuRenameRows.PerformClick()
