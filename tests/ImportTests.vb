@@ -140,6 +140,7 @@ Public Class ImportTests
             UI.Find(Of Button)(preview, "cmdBack").PerformClick()
             Dim import = ui.Child(Of DataEntry.frmWizardImportFile)()
             Assert.Equal(sFile, UI.Find(Of Control)(import, "txtFileName").Text)
+            Assert.Equal("2", UI.Find(Of ComboBox)(import, "cboDataSource").SelectedValue)
             UI.Find(Of Button)(import, "cmdBack").PerformClick()
             Assert.NotNull(ui.Child(Of DataEntry.frmWizard)())
             Assert.Equal(1, ui.Main.MdiChildren.Length)
