@@ -138,7 +138,7 @@ End Class
 
 Public Class CellEditingTests
     ''' <summary>Types the key into the first data column's cell box holding sText; True when the key is refused.</summary>
-    Private Shared Function Refused(entry As DataEntry.frmDataEntry, sText As String, cKey As Char) As Boolean
+    Friend Shared Function Refused(entry As DataEntry.frmDataEntry, sText As String, cKey As Char) As Boolean
         Dim oBox = CType(entry.DataEntryDataGrid.TableStyles(0).GridColumnStyles(1), DataGridTextBoxColumn).TextBox
         oBox.Text = sText
         Return UI.PressKey(oBox, cKey)

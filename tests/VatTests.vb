@@ -64,9 +64,8 @@ Public Class VatTests
         Using ui As New UI
             NewGrid(ui, "Binarydecimal", 2, {({"a", "3"}), ({"b", "1"})}).SaveToFileVAT(sFile, 0)
             Dim reopened = Reopen(ui, sFile)
-            Dim oBox = CType(reopened.DataEntryDataGrid.TableStyles(0).GridColumnStyles(1), DataGridTextBoxColumn).TextBox
-            Assert.False(UI.PressKey(oBox, "3"c))
-            Assert.True(UI.PressKey(oBox, "4"c))
+            Assert.False(CellEditingTests.Refused(reopened, "", "3"c))
+            Assert.True(CellEditingTests.Refused(reopened, "", "4"c))
             Assert.EndsWith(" 3 !", ui.Messages.Last)
         End Using
         File.Delete(sFile)
