@@ -317,7 +317,7 @@ Partial Public Class frmDataEntry
 		Dim MyColomnNo As Integer
 		Dim MyRowNo As Integer
 		Dim MyArr() As String
-		Dim wMydata As Integer = 0
+		Dim MyArrNo As Integer = 0
 		Dim myCol As DataColumn
 		Dim myStrArray() As String
 		Dim dvDefault As DataView
@@ -383,11 +383,11 @@ Partial Public Class frmDataEntry
 				' give a three-value row.
 				ReDim MyArr(myColHead.Length - 2)
 				myStrArray = myData(MyRowNo).Split(CChar(vbTab))
-				wMydata = 0
+				MyArrNo = 0
 				For MyColomnNo = 0 To myColHead.Length - 1
 					If Not myColHead(MyColomnNo) Is Nothing Then
-						MyArr(wMydata) = myStrArray(MyColomnNo)
-						wMydata = wMydata + 1
+						MyArr(MyArrNo) = myStrArray(MyColomnNo)
+						MyArrNo = MyArrNo + 1
 					End If
 				Next MyColomnNo
 
@@ -417,7 +417,7 @@ Partial Public Class frmDataEntry
 		With DataEntryDataGrid
 			RowNo = .CurrentCell.RowNumber
 			ColNo = .CurrentCell.ColumnNumber
-			currentRowIndexrowIndex = RowNo
+			currentRowIndex = RowNo
 			lblSlesh.Text = ""
 			lblCurrentCol.Text = ""
 			lblCurrentRow.Text = ""
@@ -575,7 +575,7 @@ Partial Public Class frmDataEntry
 	End Sub
 
 	''' <summary>
-	''' delete row. if row count >0, catch the datatable, find the rown numer (currentRowIndexrowIndex)
+	''' delete row. if row count >0, catch the datatable, find the rown numer (currentRowIndex)
 	''' delete da row. or write user error message.
 	''' </summary>
 	''' <remarks></remarks>
@@ -593,7 +593,7 @@ Partial Public Class frmDataEntry
 			If .Rows.Count > 0 Then
 				' The row comes from the stored index, not from the grid's current cell at this
 				' moment.
-				rowDeleted = .Rows(currentRowIndexrowIndex)
+				rowDeleted = .Rows(currentRowIndex)
 
 				Dim sRetMsg As String = oMessages.getMessageDescription("MESSAGES/FORMSMESSAGES/DATAENTRY/M200540", " Are you sure delete row number ") & _
 				rowDeleted.Item(0)

@@ -451,7 +451,7 @@ Partial Public Class frmDataEntry
 
         End If
     End Sub
-    Public Sub fLogOn1()
+    Public Sub setFormLayout()
 
         ' Requires an MDI parent, whose caption is set to the same title the message boxes use.
         sTitleToMesegeBox = oMessages.getMessageDescription("MESSAGES/FORMSMESSAGES/DATAENTRY/TITLE")

@@ -429,9 +429,9 @@ Partial Public Class frmDataEntry
             Dim sBuilder As StringBuilder
             r = 0
             For Each dr As DataRow In .Table.Rows
-                ' The new row goes in before the row at currentRowIndexrowIndex. r then moves on
+                ' The new row goes in before the row at currentRowIndex. r then moves on
                 ' by one, so that row and every row after it shift down one slot.
-                If r = currentRowIndexrowIndex Then
+                If r = currentRowIndex Then
                     ReDim sOldRowValue(.Table.Columns.Count - 1)
                     sOldRowValue(0) = sRowIn
                     ' Only element 0 is set, so the joined text is the name followed by empty
@@ -481,8 +481,8 @@ Partial Public Class frmDataEntry
             End With
             .DataSource = myTable.DefaultView
             ' The selection stays at the same index, which now holds the inserted row.
-            .CurrentRowIndex = currentRowIndexrowIndex
-            .Select(currentRowIndexrowIndex)
+            .CurrentRowIndex = currentRowIndex
+            .Select(currentRowIndex)
             txtRows.Text = .DataSource.table.rows.count
         End With
     End Sub

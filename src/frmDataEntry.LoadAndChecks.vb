@@ -137,7 +137,7 @@ Partial Public Class frmDataEntry
                 Me.txtRows.Text = ""
                 If Not myRowData Is Nothing Then
                     ' Restores the row selected before the grid was rebuilt.
-                    .CurrentRowIndex = currentRowIndexrowIndex
+                    .CurrentRowIndex = currentRowIndex
                     Me.txtRows.Text = .DataSource.table.rows.count
                 End If
             End With
@@ -150,7 +150,7 @@ Partial Public Class frmDataEntry
         Me.WindowState = FormWindowState.Maximized
         Me.Top = 0
         Me.Left = 0
-        fLogOn1()
+        setFormLayout()
         With mvarWizardClass
             ' Only the exact lower-case types "txt" and "vat" load a file. Anything else uses the
             ' sizes entered in the wizard.
@@ -269,11 +269,11 @@ Partial Public Class frmDataEntry
     Private Sub DataEntryDataGrid_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataEntryDataGrid.CurrentCellChanged
         Dim tblDataView As DataView
         tblDataView = DataEntryDataGrid.DataSource
-        ' Runs before currentRowIndexrowIndex is updated, so validation sees the previous cell.
+        ' Runs before currentRowIndex is updated, so validation sees the previous cell.
         ValidateValueFromGrid()
-        currentRowIndexrowIndex = sender.CurrentRowIndex
+        currentRowIndex = sender.CurrentRowIndex
         ' Indexing Table.Rows by grid row number relies on the view staying unsorted.
-        lblCurrentRow.Text = tblDataView.Table.Rows(currentRowIndexrowIndex).Item(0)
+        lblCurrentRow.Text = tblDataView.Table.Rows(currentRowIndex).Item(0)
         lblSlesh.Text = ""
         lblCurrentCol.Text = ""
         ' The column caption is shown only for regular and binary data. Octal and hex show the row

@@ -180,7 +180,7 @@ Partial Public Class frmDataEntry
         Dim da As DataView
         Dim actionRow As DataRow
         Dim table As New DataTable
-        Dim xrt As String
+        Dim sCellValue As String
         Dim MissingData() As ctrMissingData
         Dim frmListDeletetingData As New frmListDeletetingData
         Dim sMessageBox As String
@@ -196,8 +196,8 @@ Partial Public Class frmDataEntry
         With da
             For Each row As DataRow In .Table.Rows
                 For i = 1 To row.ItemArray.Length - 1
-                    xrt = row(i).ToString
-                    If (xrt.Trim.Equals("")) Then
+                    sCellValue = row(i).ToString
+                    If (sCellValue.Trim.Equals("")) Then
                         ReDim Preserve MissingData(n)
                         With MissingData(n)
                             .RowNumber = m + 1
@@ -241,7 +241,7 @@ Partial Public Class frmDataEntry
                         txtRows.Text = DataEntryDataGrid.DataSource.table.rows.count
                         RowNo = DataEntryDataGrid.CurrentCell.RowNumber
                         ColNo = DataEntryDataGrid.CurrentCell.ColumnNumber
-                        currentRowIndexrowIndex = RowNo
+                        currentRowIndex = RowNo
                         ' Column 0 holds row names, so move the current cell to column 1 when the
                         ' table has one.
                         If (ColNo = 0) And (DataEntryDataGrid.DataSource.table.Columns.Count > 1) Then ColNo = 1
@@ -377,7 +377,7 @@ Partial Public Class frmDataEntry
         ''' </summary>
         Private Sub HandleKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
 
-            Dim xdRtd As String = ""
+            Dim sTypedValue As String = ""
             Dim sMsg As String
 
             Try
@@ -395,13 +395,13 @@ Partial Public Class frmDataEntry
                         Exit Sub
                 End Select
                 ' The candidate value is the current text with the typed key appended at the end.
-                xdRtd &= CType(sender, DataGridTextBox).AccessibilityObject.Value & e.KeyChar
+                sTypedValue &= CType(sender, DataGridTextBox).AccessibilityObject.Value & e.KeyChar
 
                 ' Text that does not convert to Single, such as two dots, raises here. The Catch
                 ' shows the error and rejects the key.
-                If (CType(xdRtd, Single) > mvarWizardClass.MaxValue) Then
+                If (CType(sTypedValue, Single) > mvarWizardClass.MaxValue) Then
                     sMsg = mvarWizardClass.Msg
-                    MsgBox(sMsg + " " + xdRtd + " ", MsgBoxStyle.Critical, mvarWizardClass.MsgTitle)
+                    MsgBox(sMsg + " " + sTypedValue + " ", MsgBoxStyle.Critical, mvarWizardClass.MsgTitle)
                     e.Handled = True
                 End If
 
@@ -439,12 +439,12 @@ Partial Public Class frmDataEntry
         Private Sub HandleKeyPress(ByVal sender As Object, _
          ByVal e As KeyPressEventArgs)
 
-            Dim xdRtd As String = ""
-            Dim ML As Integer
+            Dim sTypedValue As String = ""
+            Dim iVectorLength As Integer
             Dim sMessage As String
             oMessages = Common.clsMessages.getInstance()
-            ' ML = 0 means no bit length is set, so only the Long range applies.
-            ML = mvarWizardClass.NumericVectorLength
+            ' iVectorLength = 0 means no bit length is set, so only the Long range applies.
+            iVectorLength = mvarWizardClass.NumericVectorLength
             Select Case e.KeyChar
                 Case "0" To "9"
                     e.Handled = False
@@ -455,20 +455,20 @@ Partial Public Class frmDataEntry
                     e.Handled = True
                     Exit Sub
             End Select
-            xdRtd &= CType(sender, DataGridTextBox).AccessibilityObject.Value & e.KeyChar
-            If ML = 0 Then
-                If Not Long.TryParse(xdRtd, Nothing) Then
+            sTypedValue &= CType(sender, DataGridTextBox).AccessibilityObject.Value & e.KeyChar
+            If iVectorLength = 0 Then
+                If Not Long.TryParse(sTypedValue, Nothing) Then
                     sMessage = oMessages.getMessageDescription("MESSAGES/FORMSMESSAGES/DATAENTRY/M200500", " Value of binary-decimal code should not exceed maximum ")
-                    MsgBox(sMessage + xdRtd + " !", _
+                    MsgBox(sMessage + sTypedValue + " !", _
                          MsgBoxStyle.Critical, mvarWizardClass.MsgTitle)
                     e.Handled = True
                 End If
             Else
-                ' NumericVectorLength sets the upper bound 2^ML - 1. For example, ML = 8 allows at
-                ' most 255.
-                If Val(xdRtd) > (2 ^ ML) - 1 Then
+                ' NumericVectorLength sets the upper bound 2^iVectorLength - 1. For example,
+                ' iVectorLength = 8 allows at most 255.
+                If Val(sTypedValue) > (2 ^ iVectorLength) - 1 Then
                     sMessage = oMessages.getMessageDescription("MESSAGES/FORMSMESSAGES/DATAENTRY/M200510", " Value of binary-decimal code should not exceed maximum ")
-                    MsgBox(sMessage & CType(2 ^ ML - 1, String) + " !", _
+                    MsgBox(sMessage & CType(2 ^ iVectorLength - 1, String) + " !", _
                          MsgBoxStyle.Critical, mvarWizardClass.MsgTitle)
                     e.Handled = True
                 End If
@@ -568,7 +568,7 @@ Partial Public Class frmDataEntry
         End Property
         Private Sub HandleKeyPress(ByVal sender As Object, _
          ByVal e As KeyPressEventArgs)
-            Dim xdRtd As String = ""
+            Dim sTypedValue As String = ""
             If bBinary Then
                 If ((e.KeyChar >= "A"c) And (e.KeyChar <= "Z"c)) Or ((e.KeyChar >= "a"c) And (e.KeyChar <= "z"c)) Then
                     e.Handled = False
@@ -582,8 +582,8 @@ Partial Public Class frmDataEntry
             If e.KeyChar = "0"c Or e.KeyChar = "1"c Then
                 e.Handled = False
             Else
-                xdRtd = mvarWizardClass.Msg
-                MsgBox(xdRtd + " '" + e.KeyChar + "' !", MsgBoxStyle.Critical, mvarWizardClass.MsgTitle)
+                sTypedValue = mvarWizardClass.Msg
+                MsgBox(sTypedValue + " '" + e.KeyChar + "' !", MsgBoxStyle.Critical, mvarWizardClass.MsgTitle)
                 e.Handled = True
             End If
         End Sub

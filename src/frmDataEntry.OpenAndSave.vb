@@ -414,7 +414,7 @@ Partial Public Class frmDataEntry
         Dim iCdc As Integer
         Dim iMin As Integer
         'Dali se raboti za aub8.
-        Dim aubKind As String = "0"
+        Dim sResistanceData As String = "0"
 
         Try
             ' Commits the cell being edited, so its value is included in the save.
@@ -424,14 +424,14 @@ Partial Public Class frmDataEntry
             ds = DataEntryDataGrid.DataSource
             Cursor.Current = Cursors.WaitCursor
             'Dali se raboti za otpor (aub8)
-            If oMessages.common.TypeOfData.Equals("Resistance") Then aubKind = "1"
+            If oMessages.common.TypeOfData.Equals("Resistance") Then sResistanceData = "1"
             Dim iCol As Integer
             Dim iRow As Integer
             With sStrBuilInner
                 iMin = 0
                 iRow = 0
 
-                Dim htHidden2 As New Hashtable
+                Dim htRowNames As New Hashtable
                 Dim strFirstColumn As String
                 For Each drRow In ds.Table.Rows
 
@@ -440,12 +440,12 @@ Partial Public Class frmDataEntry
                     If mvarWizardClass.DataType = clsWizard.cTxtRegular Or mvarWizardClass.DataType = clsWizard.cTxtBinary Then
                         strFirstColumn = drRow.ItemArray(0).ToString
 
-                        If htHidden2.ContainsKey(strFirstColumn) Then
+                        If htRowNames.ContainsKey(strFirstColumn) Then
                             sErr = oMessages.getMessageDescription("MESSAGES/FORMSMESSAGES/DATAENTRY/M200587", "M200587")
                             MsgBox(sErr & " " & strFirstColumn, MsgBoxStyle.Critical, Nothing)
                             Return False
                         Else
-                            htHidden2.Add(strFirstColumn, strFirstColumn)
+                            htRowNames.Add(strFirstColumn, strFirstColumn)
                         End If
 
                         For iCol = 0 To drRow.ItemArray.Length - 1
@@ -560,7 +560,7 @@ Partial Public Class frmDataEntry
                 .Append("<ROWS>").Append(iNumberRows).Append("</ROWS>").Append(vbCrLf)
                 .Append("<DATATYPE>").Append(mvarWizardClass.DataType).Append("</DATATYPE>" & vbCrLf)
                 ' RESISTANCEDATA is 1 only when TypeOfData is "Resistance".
-                .Append("<RESISTANCEDATA>").Append(aubKind).Append("</RESISTANCEDATA>").Append(vbCrLf)
+                .Append("<RESISTANCEDATA>").Append(sResistanceData).Append("</RESISTANCEDATA>").Append(vbCrLf)
                 .Append("<BASE>").Append(mvarWizardClass.BaseN).Append("</BASE>").Append(vbCrLf)
                 .Append("<CONVERTNUMBER></CONVERTNUMBER>").Append(vbCrLf)
                 .Append("<CUTOFFVALUE></CUTOFFVALUE>").Append(vbCrLf)

@@ -12,7 +12,7 @@ Partial Public Class frmDataEntry
     Private arrColumn() As String
     Private iRowFindInvalidCell As Integer
     Private iColFindInvalidCell As Integer
-    Private currentRowIndexrowIndex As Long = 0
+    Private currentRowIndex As Long = 0
     Private Const XmlMessagesNode As String = "MESSAGES/FORMSMESSAGES/DATAENTRY/"
     Private sOldFileNameXml As String = ""
     Private bMsg As Boolean = False

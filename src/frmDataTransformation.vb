@@ -328,17 +328,17 @@ Public Class frmDataTransformation
             Dim row As Integer, col As Integer
             Dim sData As String
             Dim y As String
-            Dim hilo_ct As clsCutOffValue
+            Dim oCutOffValue As clsCutOffValue
             y = clsCommonFunction.getCutOffValue(sFullFileName)
             ' The key is the bare file name after the last folder separator, matching how
-            ' hCutOffValue is filled. If the file has no entry, hilo_ct is Nothing, the comparison
+            ' hCutOffValue is filled. If the file has no entry, oCutOffValue is Nothing, the comparison
             ' below throws, and the catch reports that the file was not saved.
-            hilo_ct = hCutOffValue(IO.Path.GetFileName(sFullFileName))
+            oCutOffValue = hCutOffValue(IO.Path.GetFileName(sFullFileName))
 
             clsCommonFunction.setXmlNode("DATA/DECODEPARAMETRS/DECODEPARAMETR/CUTOFFVALUE", txtToMin.Text, sFullFileName)
 
             If Not y.Equals("") Then
-                If Not hilo_ct.CutOffValueToMin = CSng(y) Then
+                If Not oCutOffValue.CutOffValueToMin = CSng(y) Then
                     clsCommonFunction.setXmlNode("DATA/CONVERT", "", sFullFileName)
                     clsCommonFunction.setXmlNode("DATA/MATRIX", "", sFullFileName)
                 End If
@@ -1602,13 +1602,13 @@ Public Class frmDataTransformation
 
     Private Sub setInformationControls(ByVal sFileName As String)
         Dim sFullFileName As String
-        Dim hilo_ct As clsCutOffValue
+        Dim oCutOffValue As clsCutOffValue
         sFullFileName = sFilePath + sFileName
 
-        ' The selected file must have an hCutOffValue entry; otherwise hilo_ct is Nothing and the
+        ' The selected file must have an hCutOffValue entry; otherwise oCutOffValue is Nothing and the
         ' With block throws.
-        hilo_ct = hCutOffValue(sFileName)
-        With hilo_ct
+        oCutOffValue = hCutOffValue(sFileName)
+        With oCutOffValue
             Me.txtFromMin.Text = .CutOffValueFromMin
             Me.txtToMin.Text = .CutOffValueToMin
             Me.txtFromMax.Text = .CutOffValueFromMax

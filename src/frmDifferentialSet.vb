@@ -17,7 +17,7 @@ Partial Public Class frmDifferentialSet
     ''' This is the zero-based grid row used as the position for Del and Ins. It is updated on every
     ''' current-cell change.
     ''' </summary>
-    Private currentRowIndexrowIndex As Long = 0
+    Private currentRowIndex As Long = 0
     '----------------------------------------------------
    Private oMessages As Common.clsMessages         'Our friendly error messages
     Private sTitleToMesegeBox As String 'Contains the value itended to appear as the Title of An Error Message when warninng is shown to the user
@@ -228,7 +228,7 @@ Partial Public Class frmDifferentialSet
     Private Sub setDataGridProvideName(ByVal iRowsNumber As Integer)
         Dim r As Integer
         Dim oMyDataTableConv As DataTable
-        Dim oTableStyleCclProvideN As New DataGridTableStyle
+        Dim oTableStyleProvideName As New DataGridTableStyle
         Dim sHeaderNameRow As String
         Dim sRow() As String
         sHeaderNameRow = oMessages.getMessageDescription(XmlMessagesNode & "M300140", "c")
@@ -242,18 +242,18 @@ Partial Public Class frmDifferentialSet
             oStyleCn = New DataGridTableStyle
             ' The style and the table both use the table's default name, so the grid applies this
             ' style to the bound table.
-            oTableStyleCclProvideN.MappingName = oMyDataTableConv.TableName
+            oTableStyleProvideName.MappingName = oMyDataTableConv.TableName
             ' The message text becomes the DataColumn name as well as the header. Save and load
             ' therefore reach cells by index, never by column name, so translated headers do not
             ' break them.
-            setColomnsToGrid(oMessages.getMessageDescription(XmlMessagesNode & "M300110", "#"), 50, oMyDataTableConv, oTableStyleCclProvideN)
+            setColomnsToGrid(oMessages.getMessageDescription(XmlMessagesNode & "M300110", "#"), 50, oMyDataTableConv, oTableStyleProvideName)
             ' The grid is 544 wide, so the Name column is 181 and Comment is 272. Together with
             ' the 50-wide number column, this fits within the grid.
-            setColomnsToGrid(oMessages.getMessageDescription(XmlMessagesNode & "M300120", "Name"), .Width / 3, oMyDataTableConv, oTableStyleCclProvideN)
-            setColomnsToGrid(oMessages.getMessageDescription(XmlMessagesNode & "M300130", "Comment"), .Width / 2, oMyDataTableConv, oTableStyleCclProvideN)
+            setColomnsToGrid(oMessages.getMessageDescription(XmlMessagesNode & "M300120", "Name"), .Width / 3, oMyDataTableConv, oTableStyleProvideName)
+            setColomnsToGrid(oMessages.getMessageDescription(XmlMessagesNode & "M300130", "Comment"), .Width / 2, oMyDataTableConv, oTableStyleProvideName)
 
 
-            .TableStyles.Add(oTableStyleCclProvideN)
+            .TableStyles.Add(oTableStyleProvideName)
             For r = 1 To iRowsNumber
                 ReDim sRow(2)
                 sRow(0) = r
@@ -327,7 +327,7 @@ Partial Public Class frmDifferentialSet
     Private Sub setSizeGrig()
         Dim r As Integer
         Dim oMyDataTableConv As DataTable
-        Dim oTableStyleCclProvideN As New DataGridTableStyle
+        Dim oTableStyleProvideName As New DataGridTableStyle
         Dim oNumbersColumn As New DataGridTextBoxColumnNumbers
         Dim doc As New Xml.XmlDocument
         Dim RowNode As Xml.XmlNode
@@ -409,14 +409,14 @@ Partial Public Class frmDifferentialSet
                             oMyDataTableConv = New DataTable
                             Dim oStyleCn As DataGridTableStyle
                             oStyleCn = New DataGridTableStyle
-                            oTableStyleCclProvideN.MappingName = oMyDataTableConv.TableName
+                            oTableStyleProvideName.MappingName = oMyDataTableConv.TableName
                             ' Only loaded sets get the number column that filters key presses. New
                             ' grids and grids rebuilt by InsertRow use the plain text column.
-                            setColomnsToGridNumbers(oMessages.getMessageDescription(XmlMessagesNode & "M300110", "#"), 50, oMyDataTableConv, oTableStyleCclProvideN)
-                            setColomnsToGrid(oMessages.getMessageDescription(XmlMessagesNode & "M300120", "Name"), .Width / 3, oMyDataTableConv, oTableStyleCclProvideN)
-                            setColomnsToGrid(oMessages.getMessageDescription(XmlMessagesNode & "M300130", "Comment"), .Width / 2, oMyDataTableConv, oTableStyleCclProvideN)
+                            setColomnsToGridNumbers(oMessages.getMessageDescription(XmlMessagesNode & "M300110", "#"), 50, oMyDataTableConv, oTableStyleProvideName)
+                            setColomnsToGrid(oMessages.getMessageDescription(XmlMessagesNode & "M300120", "Name"), .Width / 3, oMyDataTableConv, oTableStyleProvideName)
+                            setColomnsToGrid(oMessages.getMessageDescription(XmlMessagesNode & "M300130", "Comment"), .Width / 2, oMyDataTableConv, oTableStyleProvideName)
 
-                            .TableStyles.Add(oTableStyleCclProvideN)
+                            .TableStyles.Add(oTableStyleProvideName)
 
                             For r = 1 To RowNode.ChildNodes.Count
                                 Dim sRow(2) As String
@@ -650,9 +650,9 @@ Partial Public Class frmDifferentialSet
         With oMyDataTableConv
             ' With no rows there is nothing to select, so nothing happens.
             If .Rows.Count > 0 Then
-                currentRowIndexrowIndex = DataGridProvideName.CurrentRowIndex
+                currentRowIndex = DataGridProvideName.CurrentRowIndex
                 ' The grid's index counts rows in the view's order, which a sort changes.
-                DRowSelect = CType(DataGridProvideName.DataSource, DataView)(currentRowIndexrowIndex).Row
+                DRowSelect = CType(DataGridProvideName.DataSource, DataView)(currentRowIndex).Row
                 sMsg = oMessages.getMessageDescription(XmlMessagesNode & "M300270", " Are you sure delete row number ") & DRowSelect.Item(0)
                 i = MsgBox(sMsg, MsgBoxStyle.ApplicationModal + MsgBoxStyle.YesNo + MsgBoxStyle.Question, sTitleToMesegeBox)
                 If Not i = MsgBoxResult.Yes Then
@@ -679,7 +679,7 @@ Partial Public Class frmDifferentialSet
     '*******************************************************************************************
     Private Sub DataGridProvideName_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridProvideName.CurrentCellChanged
         ' This tracks the grid's current row so Del and Ins act on it.
-        currentRowIndexrowIndex = sender.CurrentRowIndex
+        currentRowIndex = sender.CurrentRowIndex
     End Sub
     '*******************************************************************************************
     'Event Name   : cmdExcel_Click()
@@ -743,7 +743,7 @@ Partial Public Class frmDifferentialSet
             ' so the blank row lands above the current row. For example, with 3 rows and the cursor
             ' on the second, the slots become row 1, blank, row 2, row 3.
             For Each oDataRow In myDataView.ToTable.Rows
-                If j = currentRowIndexrowIndex Then
+                If j = currentRowIndex Then
                     ReDim sRow(myDataView.Table.Columns.Count - 1)
                     sNewRow(j) = Join(sRow, vbTab)
                     j = j + 1
@@ -783,8 +783,8 @@ Partial Public Class frmDifferentialSet
                 .DataSource = myDataTableConv.DefaultView
                 txtRowsNumber.Text = CStr(myDataTableConv.Rows.Count)
                 ' This re-selects the same index, which now holds the inserted blank row.
-                .CurrentRowIndex = currentRowIndexrowIndex
-                .Select(currentRowIndexrowIndex)
+                .CurrentRowIndex = currentRowIndex
+                .Select(currentRowIndex)
             End With
         Catch
         Finally
