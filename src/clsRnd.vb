@@ -63,16 +63,16 @@ Public Class clsRnd
         Dim i As Integer
         Dim j As Integer
         ' BaseArray must be set before this call, because Length on an unset array throws.
-        iSZBase = CInt(mvarBaseArray.Length)
+        iSZBase = mvarBaseArray.Length
         ' The matrix has NumberOfSample rows and SampleSize columns. With the default SampleSize
         ' of 0 the upper bound is -1, so every sample is empty.
-        ReDim mvarMatrixArray(CInt(mvarNumberOfSample - 1), CInt(mvarSampleSize - 1))
-        For i = 0 To CInt(mvarNumberOfSample - 1)
-            For j = 0 To CInt(mvarSampleSize - 1)
+        ReDim mvarMatrixArray(mvarNumberOfSample - 1, mvarSampleSize - 1)
+        For i = 0 To mvarNumberOfSample - 1
+            For j = 0 To mvarSampleSize - 1
                 ' Subtracting 1 maps GetRnd's 1..n onto the indices 0..n-1. Each draw is
                 ' independent, so an index can repeat within one sample. The cell holds the index
                 ' as text, not the item itself.
-                mvarMatrixArray(i, j) = CStr(CInt(GetRnd(iSZBase) - 1))
+                mvarMatrixArray(i, j) = CStr(GetRnd(iSZBase) - 1)
             Next
         Next
         If mvarDump Then
@@ -86,9 +86,9 @@ Public Class clsRnd
         Dim k As Integer
         Dim oFile As Common.cIOFiles.clsIOFiles
 
-        For i = 0 To CInt(mvarMatrixArray.GetLength(0) - 1)
+        For i = 0 To mvarMatrixArray.GetLength(0) - 1
             oStr.Append("-----------------Matrix number ").Append(i.ToString).Append(" -----------------").Append(ControlChars.CrLf)
-            For j = 0 To CInt(mvarMatrixArray.GetLength(1) - 1)
+            For j = 0 To mvarMatrixArray.GetLength(1) - 1
                 ' Parses the stored index back to look up the item text. The dump has one header
                 ' line per sample, then one item per line.
                 k = CInt(mvarMatrixArray(i, j))

@@ -520,11 +520,11 @@ Partial Public Class frmDataEntry
 
                         If sCurVal.Equals("1") = True Then
 
-                            sCurVal = CStr(0)
+                            sCurVal = "0"
 
                         ElseIf sCurVal.Equals("0") = True Then
 
-                            sCurVal = CStr(1)
+                            sCurVal = "1"
 
                         End If
 

@@ -97,7 +97,6 @@ Partial Public Class frmDataEntry
             Dim dtTable As DataView = DataEntryDataGrid.DataSource
             Cursor.Current = Cursors.WaitCursor
 
-            Dim sbv As StringBuilder = sBuildBody
             Dim iCountMissingRows As Integer = 0
             Dim iCountRows As Integer = 0
             For Each dr As DataRow In dtTable.Table.Rows
@@ -106,9 +105,9 @@ Partial Public Class frmDataEntry
                 If mvarWizardClass.DataType = 1 Or mvarWizardClass.DataType = 2 Then
                     For iColumnIndex = 0 To dr.ItemArray.Length - 1
                         sValue = dr.ItemArray(iColumnIndex).ToString
-                        sbv.Append(sValue)
+                        sBuildBody.Append(sValue)
                         If iColumnIndex < dr.ItemArray.Length - 1 Then
-                            sbv.Append(sColumnDelmiter)
+                            sBuildBody.Append(sColumnDelmiter)
                         End If
                         ' A blank cell is still written out; it is only listed for the dialog.
                         If sValue.Trim.Equals("") Then
@@ -128,7 +127,7 @@ Partial Public Class frmDataEntry
                 If mvarWizardClass.DataType = 3 Or mvarWizardClass.DataType = 4 Or mvarWizardClass.DataType = 7 Then
                     sValue = dr(1).ToString
                     ' The coded types write the row name and the code, as type 5 does.
-                    sbv.Append(dr(0).ToString).Append(sColumnDelmiter).Append(sValue)
+                    sBuildBody.Append(dr(0).ToString).Append(sColumnDelmiter).Append(sValue)
                     ' In types 3, 4 and 7 iColumnIndex counts rows from 0, so the first row's value
                     ' length becomes the reference. Every later value of another length is
                     ' flagged, and so is a blank one. Example: a first value "0101" sets the
@@ -151,7 +150,7 @@ Partial Public Class frmDataEntry
                     sValue = dr(1).ToString
 
                     ' Type 5 writes only the row name and the value in column 1.
-                    sbv.Append(dr(0).ToString).Append(sColumnDelmiter).Append(sValue)
+                    sBuildBody.Append(dr(0).ToString).Append(sColumnDelmiter).Append(sValue)
 
                     If sValue.Trim.Equals("") Then
                         ReDim Preserve ctrDataMissing(iCountMissingRows)
@@ -164,7 +163,7 @@ Partial Public Class frmDataEntry
                     End If
                     iColumnIndex = iColumnIndex + 1
                 End If
-                sbv.Append(sRowDelimiter)
+                sBuildBody.Append(sRowDelimiter)
                 iCountRows = iCountRows + 1
             Next
 
@@ -190,10 +189,6 @@ Partial Public Class frmDataEntry
                 End With
             Else
             End If
-
-            ' This clears only the alias; sBuildBody still holds the body that is appended further
-            ' down.
-            sbv = Nothing
 
             If Not txtComment.Text.Trim.Equals("") Then
                 sBuildHead.Append(txtComment.Text).Append(ControlChars.NewLine)

@@ -408,7 +408,7 @@ Partial Public Class frmDataEntry
                         With ctrMissingValue(iCount)
                             .RowNumber = CStr(i + 1)
                             .RowName = row(0).ToString 'row name
-                            .ColNumber = CStr(1)
+                            .ColNumber = "1"
                             .ColName = tblDataView.Table.Columns(1).Caption
                             .Value = sTest
                         End With

@@ -125,7 +125,7 @@ Public Class frmResampling
             .Maximum = 10000
             .Minimum = 0
             ' The number of samples starts at 100.
-            .Text = CStr(100)
+            .Text = "100"
         End With
 
         NumSampleSize.Maximum = 10000
