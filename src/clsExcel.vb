@@ -332,7 +332,7 @@ Public Class clsExcel
                 ' Row 3 shows the data type in column B. For type 1 only, three label/value pairs
                 ' follow in D/E, G/H and J/K, with one blank column between pairs.
                 .Cells(3, 2).Value = oCommon.setDataType(oCutOffValue.CutOffValueDataType)
-                If oCutOffValue.CutOffValueDataType = 1 Then
+                If oCutOffValue.CutOffValueDataType = clsWizard.cTxtRegular Then
                     .Cells(3, 4).Value = oMessages.getMessageDescription(sKey & "M301260", "M301260")
                     .Cells(3, 5).Value = oCutOffValue.CutOffValueFromMin
                     .Cells(3, 7).Value = oMessages.getMessageDescription(sKey & "M301270", "M301270")
@@ -378,7 +378,7 @@ Public Class clsExcel
                     .Font.Size = 10
                 End With
                 .Cells(3, 2).Value = oCommon.setDataType(oCutOffValue.CutOffValueDataType)
-                If oCutOffValue.CutOffValueDataType = 1 Then
+                If oCutOffValue.CutOffValueDataType = clsWizard.cTxtRegular Then
                     .Cells(3, 4).Value = oMessages.getMessageDescription(sKey & "M301260", "M301260")
                     .Cells(3, 5).Value = oCutOffValue.CutOffValueFromMin
                     .Cells(3, 7).Value = oMessages.getMessageDescription(sKey & "M301270", "M301270")
@@ -420,7 +420,7 @@ Public Class clsExcel
                     .Font.Size = 10
                 End With
                 .Cells(3, 2).Value = oCommon.setDataType(oCutOffValue.CutOffValueDataType)
-                If oCutOffValue.CutOffValueDataType = 1 Then
+                If oCutOffValue.CutOffValueDataType = clsWizard.cTxtRegular Then
                     .Cells(3, 4).Value = oMessages.getMessageDescription(sKey & "M301260", "M301260")
                     .Cells(3, 5).Value = oCutOffValue.CutOffValueFromMin
                     .Cells(3, 7).Value = oMessages.getMessageDescription(sKey & "M301270", "M301270")
@@ -463,7 +463,7 @@ Public Class clsExcel
                     .Font.Size = 10
                 End With
                 .Cells(3, 2).Value = oCommon.setDataType(oCutOffValue.CutOffValueDataType)
-                If oCutOffValue.CutOffValueDataType = 1 Then
+                If oCutOffValue.CutOffValueDataType = clsWizard.cTxtRegular Then
                     .Cells(3, 4).Value = oMessages.getMessageDescription(sKey & "M301260", "M301260")
                     .Cells(3, 5).Value = oCutOffValue.CutOffValueFromMin
                     .Cells(3, 7).Value = oMessages.getMessageDescription(sKey & "M301270", "M301270")

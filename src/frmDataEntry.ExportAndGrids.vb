@@ -102,7 +102,7 @@ Partial Public Class frmDataEntry
             For Each dr As DataRow In dtTable.Table.Rows
                 ' Types 1 and 2 write every column, the row name included, separated by the column
                 ' delimiter.
-                If mvarWizardClass.DataType = 1 Or mvarWizardClass.DataType = 2 Then
+                If mvarWizardClass.DataType = clsWizard.cTxtRegular Or mvarWizardClass.DataType = clsWizard.cTxtBinary Then
                     For iColumnIndex = 0 To dr.ItemArray.Length - 1
                         sValue = dr.ItemArray(iColumnIndex).ToString
                         sBuildBody.Append(sValue)
@@ -124,7 +124,7 @@ Partial Public Class frmDataEntry
                         End If
                     Next
                 End If
-                If mvarWizardClass.DataType = 3 Or mvarWizardClass.DataType = 4 Or mvarWizardClass.DataType = 7 Then
+                If mvarWizardClass.DataType = clsWizard.cTxtOctal Or mvarWizardClass.DataType = clsWizard.cTxtHexadecimal Or mvarWizardClass.DataType = clsWizard.cTxtReverseOctal Then
                     sValue = dr(1).ToString
                     ' The coded types write the row name and the code, as type 5 does.
                     sBuildBody.Append(dr(0).ToString).Append(sColumnDelmiter).Append(sValue)
@@ -146,7 +146,7 @@ Partial Public Class frmDataEntry
                     iColumnIndex = iColumnIndex + 1
                 End If
 
-                If mvarWizardClass.DataType = 5 Then
+                If mvarWizardClass.DataType = clsWizard.cTxtBinaryDeciman Then
                     sValue = dr(1).ToString
 
                     ' Type 5 writes only the row name and the value in column 1.
@@ -173,7 +173,7 @@ Partial Public Class frmDataEntry
                 With frmDeletetingData
                     .MissingData = ctrDataMissing
                     .WizardClass = mvarWizardClass
-                    If mvarWizardClass.DataType = 1 Or mvarWizardClass.DataType = 2 Then
+                    If mvarWizardClass.DataType = clsWizard.cTxtRegular Or mvarWizardClass.DataType = clsWizard.cTxtBinary Then
                         .ObjectType = "ValidityTestReg"
                     Else
                         .ObjectType = "ValidityTestOct"

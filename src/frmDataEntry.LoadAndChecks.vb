@@ -206,32 +206,32 @@ Partial Public Class frmDataEntry
 
         mvarWizardClass.MsgTitle = sTitleToMesegeBox
         Select Case mvarWizardClass.DataType
-            Case 1
+            Case clsWizard.cTxtRegular
                 setMinMaxControlVisible(True)
                 lblDataType.Text = oMessages.getMessageDescription("MESSAGES/FORMSMESSAGES/DATAENTRY/M200430", "Regular")
                 txtCols.Text = mvarWizardClass.Columns
                 txtRows.Text = mvarWizardClass.Rows
-            Case 2
+            Case clsWizard.cTxtBinary
                 lblDataType.Text = oMessages.getMessageDescription("MESSAGES/FORMSMESSAGES/DATAENTRY/M200440", "Binary")
-            Case 3
+            Case clsWizard.cTxtOctal
                 s1 = oMessages.getMessageDescription("MESSAGES/FORMSMESSAGES/DATAENTRY/M200450", "Octal") & " "
                 s1 = s1 & oMessages.getMessageDescription("MESSAGES/FORMSMESSAGES/DATAENTRY/M200451", "M200451") & " " '"Bits"
                 ' Each octal digit is 3 bits, so MaxDecimal 4 gives 12 columns.
                 txtCols.Text = mvarWizardClass.MaxDecimal * 3
                 lblDataType.Text = s1 & " " & mvarWizardClass.MaxDecimal
-            Case 7
+            Case clsWizard.cTxtReverseOctal
                 s1 = oMessages.getMessageDescription("MESSAGES/FORMSMESSAGES/DATAENTRY/M200445", "ReverseOctal") & " "
                 s1 = s1 & oMessages.getMessageDescription("MESSAGES/FORMSMESSAGES/DATAENTRY/M200451", "M200451") & " " '"Bits"
                 txtCols.Text = mvarWizardClass.MaxDecimal * 3
                 lblDataType.Text = s1 & " " & mvarWizardClass.MaxDecimal
-            Case 4
+            Case clsWizard.cTxtHexadecimal
                 s1 = oMessages.getMessageDescription("MESSAGES/FORMSMESSAGES/DATAENTRY/M200460", "Hexadecimal") & " "
                 s1 = s1 & oMessages.getMessageDescription("MESSAGES/FORMSMESSAGES/DATAENTRY/M200461", "M200461") & " " '"Bits"
                 ' Each hex digit is 4 bits, so MaxDecimal 4 gives 16 columns.
                 txtCols.Text = mvarWizardClass.MaxDecimal * 4
                 lblDataType.Text = s1 & " " & mvarWizardClass.MaxDecimal
 
-            Case 5
+            Case clsWizard.cTxtBinaryDeciman
                 lblDataType.Text = oMessages.getMessageDescription("MESSAGES/FORMSMESSAGES/DATAENTRY/M200470", "Binary Decimal")
                 txtCols.Text = mvarWizardClass.NumericVectorLength
                 ' Bit count of MaxValue. For 100, Log10(100)/Log10(2) is 6.64, Int gives 6, plus 1
@@ -278,7 +278,7 @@ Partial Public Class frmDataEntry
         lblCurrentCol.Text = ""
         ' The column caption is shown only for regular and binary data. Octal and hex show the row
         ' alone.
-        If mvarWizardClass.DataType = 1 Or mvarWizardClass.DataType = 2 Then
+        If mvarWizardClass.DataType = clsWizard.cTxtRegular Or mvarWizardClass.DataType = clsWizard.cTxtBinary Then
             lblCurrentCol.Text = tblDataView.Table.Columns.Item(sender.CurrentCell.columnNumber).Caption
             lblSlesh.Text = "/"
         End If
@@ -305,7 +305,7 @@ Partial Public Class frmDataEntry
                 Else
                     For j = iColFindInvalidCell + 1 To row.ItemArray.Length - 1
                         sTest = row(j).ToString
-                        If mvarWizardClass.DataType = 1 Or mvarWizardClass.DataType = 2 Then
+                        If mvarWizardClass.DataType = clsWizard.cTxtRegular Or mvarWizardClass.DataType = clsWizard.cTxtBinary Then
                             If sTest.Trim.Equals("") Then
                                 DataEntryDataGrid.CurrentCell = New DataGridCell(i, j)
                                 iRowFindInvalidCell = i
@@ -319,7 +319,7 @@ Partial Public Class frmDataEntry
                                 bFindInvalidCell = True
                                 Exit Sub
                             End If
-                        ElseIf mvarWizardClass.DataType = 3 Or mvarWizardClass.DataType = 4 Then
+                        ElseIf mvarWizardClass.DataType = clsWizard.cTxtOctal Or mvarWizardClass.DataType = clsWizard.cTxtHexadecimal Then
                             ' For octal and hex, a cell is invalid when blank or when its length
                             ' is not MaxDecimal. With MaxDecimal 3, "17" is flagged. Types 5, 6
                             ' and 7 are never flagged.
@@ -382,7 +382,7 @@ Partial Public Class frmDataEntry
         With tblDataView
             For Each row As DataRow In .Table.Rows
 
-                If mvarWizardClass.DataType = 1 Or mvarWizardClass.DataType = 2 Then
+                If mvarWizardClass.DataType = clsWizard.cTxtRegular Or mvarWizardClass.DataType = clsWizard.cTxtBinary Then
                     For j = 1 To row.ItemArray.Length - 1
                         sTest = row(j).ToString
                         If sTest.Trim.Equals("") Then
@@ -399,7 +399,7 @@ Partial Public Class frmDataEntry
                         End If
                     Next
 
-                ElseIf mvarWizardClass.DataType = 3 Or mvarWizardClass.DataType = 4 Then
+                ElseIf mvarWizardClass.DataType = clsWizard.cTxtOctal Or mvarWizardClass.DataType = clsWizard.cTxtHexadecimal Then
                     ' Octal and hex rows hold one coded string in column 1, so only that cell is
                     ' checked.
                     sTest = row(1).ToString
@@ -451,7 +451,7 @@ Partial Public Class frmDataEntry
         Try
             Dim xItem, xmsg As String
             With Me.DataEntryDataGrid
-                If mvarWizardClass.DataType <> 1 Then Exit Sub
+                If mvarWizardClass.DataType <> clsWizard.cTxtRegular Then Exit Sub
                 xItem = .DataSource.Table.Rows.Item(Me.RowNo).Item(Me.ColNo).ToString
                 ' Moving the current cell back to the bad cell raises CurrentCellChanged again.
                 ' bMsgFlag swallows that one re-entry so the message is not shown twice, and RowNo

@@ -253,7 +253,7 @@ Partial Public Class frmDataEntry
                         If (DataEntryDataGrid.DataSource.table.Rows.Count > 0) Then
                             lblCurrentRow.Text = DataEntryDataGrid.DataSource.table.Rows.Item(RowNo).Item(0)
                             ' A column caption is shown only for data types 1 and 2.
-                            If (mvarWizardClass.DataType = 1 Or mvarWizardClass.DataType = 2) Then
+                            If (mvarWizardClass.DataType = clsWizard.cTxtRegular Or mvarWizardClass.DataType = clsWizard.cTxtBinary) Then
                                 lblCurrentCol.Text = DataEntryDataGrid.DataSource.table.Columns(ColNo).Caption
                                 lblSlesh.Text = "/"
                             End If
@@ -290,7 +290,7 @@ Partial Public Class frmDataEntry
             For Each row As DataRow In .Table.Rows
                 ' Only data types 3 and 4 are checked. A row is listed when the text in column 1
                 ' is not exactly MaxDecimal characters long.
-                If (mvarWizardClass.DataType = 3 Or mvarWizardClass.DataType = 4) Then
+                If (mvarWizardClass.DataType = clsWizard.cTxtOctal Or mvarWizardClass.DataType = clsWizard.cTxtHexadecimal) Then
                     If Not (row(1).ToString.Length = mvarWizardClass.MaxDecimal) Then
                         ReDim Preserve MissingData(n)
                         With MissingData(n)

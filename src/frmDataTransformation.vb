@@ -272,18 +272,18 @@ Public Class frmDataTransformation
         Dim VatType As Double
         VatType = Val(sDataType)
         Select Case VatType
-            Case 3 ' octal
+            Case clsWizard.cTxtOctal
                 bFlag = setOctal(False, sFullFileName)
-            Case 7 'reverse octal
+            Case clsWizard.cTxtReverseOctal
                 bFlag = setReverseOctal(False, sFullFileName)
-            Case 4 ' hexadecimal
+            Case clsWizard.cTxtHexadecimal
                 bFlag = setHexaDecimal(False, sFullFileName)
-            Case 5 ' decimal
+            Case clsWizard.cTxtBinaryDeciman
                 bFlag = setDecimal(False, sFullFileName)
             ' Every cell must be present. The first missing cell shows a message, clears
             ' arrDecode, and exits before the file is written. Column 0 is copied as is; every
             ' other cell goes through the cut-off mapping in GetDecodeValue.
-            Case 1, 2
+            Case clsWizard.cTxtRegular, clsWizard.cTxtBinary
                 Dim sMatrix As String
 
                 ReDim arrDecode(arrGrid.GetLength(0) - 1, arrGrid.GetLength(1) - 1)
@@ -800,7 +800,7 @@ Public Class frmDataTransformation
         sDataType = clsCommonFunction.getDataType(sFullFileName)
 
         ' Coded types get 150-pixel name and code columns because the code strings are long.
-        If Not (Val(sDataType) = 1 Or Val(sDataType) = 2) Then
+        If Not (Val(sDataType) = clsWizard.cTxtRegular Or Val(sDataType) = clsWizard.cTxtBinary) Then
             columnsGrid.arrColWidth(0) = 150
             columnsGrid.arrColWidth(1) = 150
         End If
@@ -813,16 +813,16 @@ Public Class frmDataTransformation
         ' The DataGrid2 layout is rebuilt with the same per-digit widths the set functions use.
         ' Types 1, 2 and 6 keep the layout built for DataGrid1.
         Select Case Val(sDataType)
-            Case 1, 2
-            Case 4 ' hexadecimal
+            Case clsWizard.cTxtRegular, clsWizard.cTxtBinary
+            Case clsWizard.cTxtHexadecimal
                 maxVal = getMaxLengthHexadecimalAndOctal(arrrow)
                 maxVal = maxVal * 4
                 columnsGrid = getColumnGridStructure(maxVal, 50, sFullFileName)
-            Case 3, 7 ' octal and reverse octal
+            Case clsWizard.cTxtOctal, clsWizard.cTxtReverseOctal
                 maxVal = getMaxLengthHexadecimalAndOctal(arrrow)
                 maxVal = maxVal * 3
                 columnsGrid = getColumnGridStructure(maxVal, 50, sFullFileName)
-            Case 5 'decimal
+            Case clsWizard.cTxtBinaryDeciman
                 For row = 0 To arrrow.GetLength(0) - 1
                     If arrrow(row).Length > 0 Then
                         arrCol = Split(arrrow(row), ",")
@@ -1002,15 +1002,15 @@ Public Class frmDataTransformation
         Dim VatType As Double
         VatType = Val(sDataType)
         Select Case VatType
-            Case 3 ' octal
+            Case clsWizard.cTxtOctal
                 bFlag = setOctal(False, sFullFileName)
-            Case 7 'reverse octal
+            Case clsWizard.cTxtReverseOctal
                 bFlag = setReverseOctal(False, sFullFileName)
-            Case 4 ' hexadecimal
+            Case clsWizard.cTxtHexadecimal
                 bFlag = setHexaDecimal(False, sFullFileName)
-            Case 5 ' decimal
+            Case clsWizard.cTxtBinaryDeciman
                 bFlag = setDecimal(False, sFullFileName)
-            Case 1, 2
+            Case clsWizard.cTxtRegular, clsWizard.cTxtBinary
                 Dim sMatrix As String
 
                 ReDim arrDecode(arrGrid.GetLength(0) - 1, arrGrid.GetLength(1) - 1)
@@ -1308,9 +1308,9 @@ Public Class frmDataTransformation
         Dim iDataType As Integer = clsCommonFunction.getDataType(sFilePath & sFileName)
         With clsCommonFunction
             Select Case iDataType
-                Case 1
+                Case clsWizard.cTxtRegular
                     bFlag = setCutOffValue(sFileName)
-                Case 2, 3, 4, 5, 7
+                Case clsWizard.cTxtBinary, clsWizard.cTxtOctal, clsWizard.cTxtHexadecimal, clsWizard.cTxtBinaryDeciman, clsWizard.cTxtReverseOctal
                     bFlag = True
                     cut_off_value = New clsCutOffValue
                     With cut_off_value
@@ -1616,14 +1616,14 @@ Public Class frmDataTransformation
             Me.lblTypeDesc.Text = setDataType(.CutOffValueDataType)
             Me.txtCutOffValue.Text = .CutOffValueToMin
             Call setVisible(False, False)
-            If .CutOffValueDataType = 1 Then
+            If .CutOffValueDataType = clsWizard.cTxtRegular Then
                 Call setVisible(True, True)
                 Me.txtMinValue.Text = .CutOffValueFromMin
                 Me.txtMaxValue.Text = .CutOffValueToMax
             End If
             ' For non-binary types the cut-off labels are emptied after being filled.
             ' cmdConvert_Click refills them from hCutOffValue before decoding.
-            If .CutOffValueDataType <> 1 Then
+            If .CutOffValueDataType <> clsWizard.cTxtRegular Then
                 Call ClearControls()
             End If
         End With

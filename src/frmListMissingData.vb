@@ -64,7 +64,7 @@ Public Class frmListMissingData
 
             ' Data types 1 and 2 get four columns (row number, row name, column name, column
             ' number). Any other type gets three, with the row's value in place of column details.
-            If mvarWizardClass.DataType = 1 Or mvarWizardClass.DataType = 2 Then
+            If mvarWizardClass.DataType = clsWizard.cTxtRegular Or mvarWizardClass.DataType = clsWizard.cTxtBinary Then
 
                 oCommonFunction.setColomnsToGrid(oMessages.getMessageDescription(XmlMessagesNode & "M309030", "M309030"), 50, oDatatable, oTableStylr)
                 oCommonFunction.setColomnsToGrid(oMessages.getMessageDescription(XmlMessagesNode & "M309040", "M309040"), 100, oDatatable, oTableStylr)
@@ -89,7 +89,7 @@ Public Class frmListMissingData
 
                 ' The array length must match the number of columns set up above, so this test
                 ' must stay the same as the one that built the columns.
-                If mvarWizardClass.DataType = 1 Or mvarWizardClass.DataType = 2 Then
+                If mvarWizardClass.DataType = clsWizard.cTxtRegular Or mvarWizardClass.DataType = clsWizard.cTxtBinary Then
 
                     ReDim data(3)
                     data(0) = mvarArrMissingData(iCounter).RowNumber
@@ -150,7 +150,7 @@ Public Class frmListMissingData
                 For iCounter = 0 To mvarArrMissingData.Length - 1
                     objStringBuilder.Append(mvarArrMissingData(iCounter).RowNumber).Append(vbTab)
                     objStringBuilder.Append(mvarArrMissingData(iCounter).RowName).Append(vbTab)
-                    If mvarWizardClass.DataType = 1 Or mvarWizardClass.DataType = 2 Then
+                    If mvarWizardClass.DataType = clsWizard.cTxtRegular Or mvarWizardClass.DataType = clsWizard.cTxtBinary Then
                         objStringBuilder.Append(mvarArrMissingData(iCounter).ColName).Append(vbTab)
                         objStringBuilder.Append(mvarArrMissingData(iCounter).ColNumber).Append(vbTab).Append(vbCrLf)
                     Else

@@ -48,7 +48,7 @@ Public Class frmSetParameters
             iDataType = .DataType
         End With
 
-        If iDataType = 0 Then iDataType = 1
+        If iDataType = 0 Then iDataType = clsWizard.cTxtRegular
 
         'Set the ComboBox with the files existing in the DifferentialSet folder.
         SetFilesCombo()
@@ -292,10 +292,10 @@ Public Class frmSetParameters
     Private Sub cboDataType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim objCombo As New clsCombo("", "")
         Select Case CInt(objCombo.ShortName)
-            Case 2
+            Case clsWizard.cTxtBinary
                 Me.txtMinValue.Text = 0
                 Me.txtMaxValue.Text = 1
-            Case 5
+            Case clsWizard.cTxtBinaryDeciman
                 NumMaxDecimal.Enabled = True
             Case 6
                 NumMaxDecimal.Enabled = True

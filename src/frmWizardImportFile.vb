@@ -240,19 +240,19 @@ Public Class frmWizardImportFile
     ''' </summary>
     Private Function setDataType() As Integer
         If rdoRegular.Checked = True Then
-            setDataType = 1
+            setDataType = clsWizard.cTxtRegular
         ElseIf rdoBinary.Checked = True Then
-            setDataType = 2
+            setDataType = clsWizard.cTxtBinary
         ElseIf rdoBinarydecimal.Checked = True Then
-            setDataType = 5
+            setDataType = clsWizard.cTxtBinaryDeciman
         ElseIf rdoHexadecimal.Checked = True Then
-            setDataType = 4
+            setDataType = clsWizard.cTxtHexadecimal
         ElseIf rdoNDecimal.Checked = True Then
             setDataType = 6
         ElseIf rdoOctal.Checked = True Then
-            setDataType = 3
+            setDataType = clsWizard.cTxtOctal
         ElseIf rdoReverseOctal.Checked = True Then
-            setDataType = 7
+            setDataType = clsWizard.cTxtReverseOctal
         End If
     End Function
 

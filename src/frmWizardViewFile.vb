@@ -110,9 +110,9 @@ Public Class frmWizardViewFile
         With mvarWizardClass
             ' Types 3, 4, 5 and 7 get a row-name column plus one value column. Types 1 and 2 get
             ' one column per field. For any other type the grid is left as it was.
-            If .DataType = 5 Or .DataType = 4 Or .DataType = 7 Or .DataType = 3 Then
+            If .DataType = clsWizard.cTxtBinaryDeciman Or .DataType = clsWizard.cTxtHexadecimal Or .DataType = clsWizard.cTxtReverseOctal Or .DataType = clsWizard.cTxtOctal Then
                 FillPreViewGridOctal(arrRowTemp)
-            ElseIf .DataType = 1 Or .DataType = 2 Then 'In case of islamic and egyption data types
+            ElseIf .DataType = clsWizard.cTxtRegular Or .DataType = clsWizard.cTxtBinary Then
                 FillPreViewGridRegular(arrRowTemp)
             End If
         End With
@@ -199,13 +199,13 @@ Public Class frmWizardViewFile
                 Else
                     columnName = "#"
                     With oMessages
-                        If mvarWizardClass.DataType = 5 Then
+                        If mvarWizardClass.DataType = clsWizard.cTxtBinaryDeciman Then
                             value = .getMessageDescription("MESSAGES/FORMSMESSAGES/DATAENTRY/M117940", "M117940")
-                        ElseIf mvarWizardClass.DataType = 3 Then
+                        ElseIf mvarWizardClass.DataType = clsWizard.cTxtOctal Then
                             value = .getMessageDescription("MESSAGES/FORMSMESSAGES/DATAENTRY/M117920", "M117920")
-                        ElseIf mvarWizardClass.DataType = 7 Then
+                        ElseIf mvarWizardClass.DataType = clsWizard.cTxtReverseOctal Then
                             value = .getMessageDescription("MESSAGES/FORMSMESSAGES/DATAENTRY/M117925", "M117925")
-                        ElseIf mvarWizardClass.DataType = 4 Then
+                        ElseIf mvarWizardClass.DataType = clsWizard.cTxtHexadecimal Then
                             value = .getMessageDescription("MESSAGES/FORMSMESSAGES/DATAENTRY/M117930", "M117930")
                         End If
                     End With
@@ -507,7 +507,7 @@ Public Class frmWizardViewFile
         ' Validation runs on the table the preview shows. Column 0 holds row names, so the checks
         ' start at column 1.
         ValueTable = CType(PreViewDataGrid.DataSource, DataTable)
-        If mvarWizardClass.DataType = 1 Then 'islamic
+        If mvarWizardClass.DataType = clsWizard.cTxtRegular Then
             Dim valueRow As DataRow
             For Each valueRow In ValueTable.Rows()
                 For y = 1 To valueRow.ItemArray.Length - 1
@@ -537,7 +537,7 @@ Public Class frmWizardViewFile
             Next
         End If
 
-        If mvarWizardClass.DataType = 2 Then 'Egyption
+        If mvarWizardClass.DataType = clsWizard.cTxtBinary Then
             Dim valueRow As DataRow
             For Each valueRow In ValueTable.Rows()
                 For y = 1 To valueRow.ItemArray.Length - 1
@@ -558,7 +558,7 @@ Public Class frmWizardViewFile
 
             Next
         End If
-        If mvarWizardClass.DataType = 3 Or mvarWizardClass.DataType = 7 Then 'Roman
+        If mvarWizardClass.DataType = clsWizard.cTxtOctal Or mvarWizardClass.DataType = clsWizard.cTxtReverseOctal Then
             Dim valueRow As DataRow
             m = 0
             For Each valueRow In ValueTable.Rows()
@@ -601,7 +601,7 @@ Public Class frmWizardViewFile
                 m = m + 1
             Next
         End If
-        If mvarWizardClass.DataType = 4 Then 'Octadic
+        If mvarWizardClass.DataType = clsWizard.cTxtHexadecimal Then
             Dim valueRow As DataRow
             m = 0
             For Each valueRow In ValueTable.Rows()
@@ -640,7 +640,7 @@ Public Class frmWizardViewFile
                 m = m + 1
             Next
         End If
-        If mvarWizardClass.DataType = 5 Then 'Shekla
+        If mvarWizardClass.DataType = clsWizard.cTxtBinaryDeciman Then
             Dim valueRow As DataRow
 
             For Each valueRow In ValueTable.Rows()
