@@ -75,8 +75,8 @@ Partial Public Class frmDataEntry
 
     Public Function SetDataExport(ByVal sFilePath As String, ByVal sRowDelimiter As String, ByVal sColumnDelmiter As String, ByVal iSkipRows As Int32, ByVal iFirstRow As Int32) As Boolean
         Dim iColumnIndex As Integer
-        Dim iColIndex1 As Integer
-        Dim iColIndex As Integer
+        Dim iFirstValueLength As Integer
+        Dim iValueLength As Integer
         Dim sBuildHead As StringBuilder = New StringBuilder
         Dim sBuildBody As StringBuilder = New StringBuilder
         Dim cIo As clsIOFiles
@@ -132,9 +132,9 @@ Partial Public Class frmDataEntry
                     ' length becomes the reference. Every later value of another length is
                     ' flagged, and so is a blank one. Example: a first value "0101" sets the
                     ' length to 4, so a later "011" is listed.
-                    If iColumnIndex = 0 Then iColIndex1 = sValue.Length
-                    iColIndex = sValue.Length
-                    If Not iColIndex1 = iColIndex Or sValue.Trim.Equals("") Then
+                    If iColumnIndex = 0 Then iFirstValueLength = sValue.Length
+                    iValueLength = sValue.Length
+                    If Not iFirstValueLength = iValueLength Or sValue.Trim.Equals("") Then
                         ReDim Preserve ctrDataMissing(iCountMissingRows)
                         With ctrDataMissing(iCountMissingRows)
                             .RowNumber = iCountRows + 1

@@ -70,7 +70,6 @@ Partial Public Class frmDataEntry
         Dim myStyle As New System.Windows.Forms.DataGridTableStyle
         Dim tblDataView As DataView
         Dim dt As New DataTable
-        Dim stxt() As String
         Dim myColumn() As String
         Dim myRowData() As String = Nothing
 
@@ -120,7 +119,6 @@ Partial Public Class frmDataEntry
                 .TableStyles.Add(myStyle)
                 If Not myRowData Is Nothing Then
                     For i = 0 To myRowData.Length - 1
-                        ReDim stxt(Me.arrColumn.Length - 1)
                         dt.Rows.Add(myRowData(i).Split(CType(vbTab, Char)))
                     Next i
 

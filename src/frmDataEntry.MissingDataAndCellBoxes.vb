@@ -21,8 +21,8 @@ Partial Public Class frmDataEntry
         Dim t As New DataGridTableStyle
         Dim rowValue() As String
         Dim table As New DataTable
-        Dim itcol() As String
-        Dim icol(), srt() As String
+        Dim arrOldRow() As String
+        Dim icol(), arrNewRow() As String
         Dim n As Integer = 0
         Dim MissingData() As ctrMissingData, strTmp As String
         Dim foundtableString As String
@@ -53,7 +53,7 @@ Partial Public Class frmDataEntry
                 sb.Append(strTmp).Append(vbTab)
 
                 ' A column is listed only once, however many of its cells are empty; clearing its
-                ' caption at 76 also marks it as dropped when the table is rebuilt below.
+                ' caption here also marks it as dropped when the table is rebuilt below.
                 If (strTmp.Equals("") And icol(ii) IsNot Nothing) Then
                     ReDim Preserve MissingData(n)
                     With MissingData(n)
@@ -106,18 +106,18 @@ Partial Public Class frmDataEntry
                             ' Each listed column cleared exactly one slot of icol, so this length
                             ' equals the columns kept. For example, 6 columns with 2 listed gives
                             ' 4 cells per rebuilt row.
-                            ReDim srt(icol.Length - MissingData.Length - 1)
-                            ' Row text is rebuilt from the tab-joined string made at 80, so
+                            ReDim arrNewRow(icol.Length - MissingData.Length - 1)
+                            ' Row text is rebuilt from the tab-joined string made above, so
                             ' split positions line up with the original column indexes in icol.
-                            itcol = rowValue(im).Split(CChar(vbTab))
+                            arrOldRow = rowValue(im).Split(CChar(vbTab))
                             n = 0
                             For i As Integer = 0 To icol.Length - 1
                                 If icol(i) IsNot Nothing Then
-                                    srt(n) = itcol(i)
+                                    arrNewRow(n) = arrOldRow(i)
                                     n += 1
                                 End If
                             Next
-                            table.Rows.Add(srt)
+                            table.Rows.Add(arrNewRow)
                         Next
                         With table.DefaultView
                             .ApplyDefaultSort = False

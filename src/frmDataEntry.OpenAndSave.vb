@@ -411,7 +411,7 @@ Partial Public Class frmDataEntry
         Dim arrB() As String
         Dim ctrMissingData As New frmListMissingData
         'Kolkava sekojna vrednost (vo DataGrid) mora da bide eden po ostanatite.
-        Dim iCdc As Integer
+        Dim iFirstValueLength As Integer
         Dim iMin As Integer
         'Dali se raboti za aub8.
         Dim sResistanceData As String = "0"
@@ -475,15 +475,15 @@ Partial Public Class frmDataEntry
                         sRowString = drRow(1).ToString
 
                         .Append(drRow(0).ToString).Append(",").Append(sRowString)
-                        ' iCol starts at 0 and increases once per row, so iCdc takes the value
-                        ' length of the first row. Example: first value "1A3F" sets 4, and a later
-                        ' "1A3" is logged.
-                        If (iCol = 0) Then iCdc = sRowString.Length
+                        ' iCol starts at 0 and increases once per row, so iFirstValueLength takes
+                        ' the value length of the first row. Example: first value "1A3F" sets 4, and
+                        ' a later "1A3" is logged.
+                        If (iCol = 0) Then iFirstValueLength = sRowString.Length
 
-                        Dim iCol2 As Integer = sRowString.Length
+                        Dim iValueLength As Integer = sRowString.Length
                         ' Values whose length differs from the first row's, and blank values, are
                         ' logged together with their text.
-                        If Not iCdc = iCol2 Or sRowString.Trim.Equals("") Then
+                        If Not iFirstValueLength = iValueLength Or sRowString.Trim.Equals("") Then
                             ReDim Preserve structMissingData(iMin)
                             With structMissingData(iMin)
                                 .RowNumber = iRow + 1
