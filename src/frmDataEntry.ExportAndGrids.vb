@@ -27,7 +27,7 @@ Partial Public Class frmDataEntry
                     ' unwritten.
                     Dim ibutton As Integer = MsgBox(sExtraText, MsgBoxStyle.YesNo + MsgBoxStyle.Question, sTitleToMesegeBox)
                     sFilePath = sOldFileNameXml
-                    If ibutton = 7 Then Exit Sub '-- No do nothing !
+                    If ibutton = vbNo Then Exit Sub '-- No do nothing !
                 End If
                 Select Case mvarWizardClass.FileType
                     Case "vat"
@@ -53,14 +53,14 @@ Partial Public Class frmDataEntry
                     End If
                     mvarWizardClass.FileType = "txt"
                     mvarWizardClass.FilePath = sFilePath
-                    If iPressedButton <> 7 Then mvarWizardClass.ColumnDelimiter = sColumnDelmiter
+                    If iPressedButton <> vbNo Then mvarWizardClass.ColumnDelimiter = sColumnDelmiter
                 End If
             Case "RndNameFile"
         End Select
-        ' 7 is the No answer to the work-file question. iPressedButton stays 0 when no question
+        ' vbNo is the answer No to the work-file question. iPressedButton stays 0 when no question
         ' was shown, so the previous work file is reloaded only after an explicit No. FileType was
         ' already changed above, so the branch follows the type just saved.
-        If iPressedButton = 7 Then
+        If iPressedButton = vbNo Then
             SetFileNameToPathControl(sNewFilePath)
             With mvarWizardClass
                 Select Case .FileType.ToLower
@@ -240,7 +240,7 @@ Partial Public Class frmDataEntry
                     sExtraText = sOldFileNameXml & oMessages.getMessageDescription("MESSAGES/FORMSMESSAGES/DATAENTRY/M200405", sExtraText)
                     Dim ibutton As Integer = MsgBox(sExtraText, MsgBoxStyle.YesNo + MsgBoxStyle.Question, sTitleToMesegeBox)
                     sFilePath = sOldFileNameXml
-                    If ibutton = 7 Then Exit Sub '-- No do nothing !
+                    If ibutton = vbNo Then Exit Sub '-- No do nothing !
                 End If
                 Select Case mvarWizardClass.FileType
                     Case "vat"
@@ -272,7 +272,7 @@ Partial Public Class frmDataEntry
             Case "RndNameFile"
 
         End Select
-        If iPressedButton = 7 Then
+        If iPressedButton = vbNo Then
             SetFileNameToPathControl(sNewFilePath)
             With mvarWizardClass
                 Select Case .FileType.ToLower

@@ -531,7 +531,7 @@ Partial Public Class frmDataEntry
         Private Sub HandleKeyPress(ByVal sender As Object, _
          ByVal e As KeyPressEventArgs)
             Dim Ch As Integer
-            If e.KeyChar = Chr(8) Then
+            If e.KeyChar = vbBack Then
                 e.Handled = False
                 Exit Sub
             End If

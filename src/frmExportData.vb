@@ -179,12 +179,12 @@ Public Class frmExportData
         alRow = New ArrayList
         With alColumn
             .Add(New Common.clsCombo("Select", "0"))
-            .Add(New Common.clsCombo("{CR}{LF}", ChrW(13) & ChrW(10)))
-            .Add(New Common.clsCombo("{CR}", ChrW(13)))
-            .Add(New Common.clsCombo("{LF}", ChrW(10)))
+            .Add(New Common.clsCombo("{CR}{LF}", vbCrLf))
+            .Add(New Common.clsCombo("{CR}", vbCr))
+            .Add(New Common.clsCombo("{LF}", vbLf))
             .Add(New Common.clsCombo("Semicolon", ";"))
             .Add(New Common.clsCombo("Comma", ","))
-            .Add(New Common.clsCombo("Tab", ChrW(9)))
+            .Add(New Common.clsCombo("Tab", vbTab))
         End With
 
 
@@ -192,7 +192,7 @@ Public Class frmExportData
         ' value cmdOk rejects for text files.
         With alRow
             .Add(New Common.clsCombo("Select", "0"))
-            .Add(New Common.clsCombo("Tab", ChrW(9)))
+            .Add(New Common.clsCombo("Tab", vbTab))
             .Add(New Common.clsCombo("Semicolon", ";"))
             .Add(New Common.clsCombo("Comma", ","))
             .Add(New Common.clsCombo("Space", ChrW(32)))
@@ -317,7 +317,7 @@ Public Class frmExportData
             ' FileType is 1 or 2 here, because 0 was rejected above.
             mvariFileType = CInt(cboDataSource.SelectedValue)
             ' The row delimiter is always CR LF, whatever the user picked.
-            mvarsRowDelimiter = ChrW(13) & ChrW(10)
+            mvarsRowDelimiter = vbCrLf
             ' For the results file this may pass back the "0" placeholder, since the combo is not
             ' checked for that type.
             mvarsColumnDelmiter = CStr(Me.cboColumnDelmiter.SelectedValue)
