@@ -279,7 +279,7 @@ Public Class frmWizardViewFile
         End Try
     End Sub
     Private Sub FillPreViewGridRegular(ByVal arrRowTemp As Array)
-        'In case of islamic and egyption data types
+        'In case of regular and binary data types
         Dim MyDataTable As New DataTable
         Dim MyDataGridTableStyle As New DataGridTableStyle()
         Dim myDataColumn As DataColumn
@@ -576,7 +576,7 @@ Public Class frmWizardViewFile
                 End If
                 Dim value As Integer = valueRow.ItemArray(1).length
                 If Not valueRow.ItemArray(1).Equals("") Then
-                    'check for the octadic value length
+                    'check for the octal value length
                     If Not value = min Then
                         msg = oMessages.getMessageDescription("MESSAGES/FORMSMESSAGES/FRMWIZARDVIEWFILE/M310245", "M310245")
                         msg = msg & " " & valueRow.ItemArray(1)
@@ -615,7 +615,7 @@ Public Class frmWizardViewFile
                     min = valueRow.ItemArray(1).length
                 End If
                 Dim value As Integer = valueRow.ItemArray(1).length
-                'check for the octadic value length
+                'check for the hexadecimal value length
                 If Not valueRow.ItemArray(1).Equals("") Then
                     If Not value = min Then
                         msg = oMessages.getMessageDescription("MESSAGES/FORMSMESSAGES/FRMWIZARDVIEWFILE/M310265", "M310265")
