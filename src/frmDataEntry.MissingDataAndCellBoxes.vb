@@ -568,7 +568,7 @@ Partial Public Class frmDataEntry
         End Property
         Private Sub HandleKeyPress(ByVal sender As Object, _
          ByVal e As KeyPressEventArgs)
-            Dim sTypedValue As String = ""
+            Dim sMsg As String = ""
             If bBinary Then
                 If ((e.KeyChar >= "A"c) And (e.KeyChar <= "Z"c)) Or ((e.KeyChar >= "a"c) And (e.KeyChar <= "z"c)) Then
                     e.Handled = False
@@ -582,8 +582,8 @@ Partial Public Class frmDataEntry
             If e.KeyChar = "0"c Or e.KeyChar = "1"c Then
                 e.Handled = False
             Else
-                sTypedValue = mvarWizardClass.Msg
-                MsgBox(sTypedValue + " '" + e.KeyChar + "' !", MsgBoxStyle.Critical, mvarWizardClass.MsgTitle)
+                sMsg = mvarWizardClass.Msg
+                MsgBox(sMsg + " '" + e.KeyChar + "' !", MsgBoxStyle.Critical, mvarWizardClass.MsgTitle)
                 e.Handled = True
             End If
         End Sub

@@ -331,8 +331,8 @@ Public Class frmDataTransformation
             Dim oCutOffValue As clsCutOffValue
             y = clsCommonFunction.getCutOffValue(sFullFileName)
             ' The key is the bare file name after the last folder separator, matching how
-            ' hCutOffValue is filled. If the file has no entry, oCutOffValue is Nothing, the comparison
-            ' below throws, and the catch reports that the file was not saved.
+            ' hCutOffValue is filled. If the file has no entry, oCutOffValue is Nothing, the
+            ' comparison below throws, and the catch reports that the file was not saved.
             oCutOffValue = hCutOffValue(IO.Path.GetFileName(sFullFileName))
 
             clsCommonFunction.setXmlNode("DATA/DECODEPARAMETRS/DECODEPARAMETR/CUTOFFVALUE", txtToMin.Text, sFullFileName)
@@ -1605,8 +1605,8 @@ Public Class frmDataTransformation
         Dim oCutOffValue As clsCutOffValue
         sFullFileName = sFilePath + sFileName
 
-        ' The selected file must have an hCutOffValue entry; otherwise oCutOffValue is Nothing and the
-        ' With block throws.
+        ' The selected file must have an hCutOffValue entry; otherwise oCutOffValue is Nothing and
+        ' the With block throws.
         oCutOffValue = hCutOffValue(sFileName)
         With oCutOffValue
             Me.txtFromMin.Text = .CutOffValueFromMin
